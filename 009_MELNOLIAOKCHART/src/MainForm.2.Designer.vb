@@ -1,0 +1,51 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents uxStatusBar As Infragistics.Win.UltraWinStatusBar.UltraStatusBar
+    Friend WithEvents UltraGroupBox1 As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents uxDatabaseListBox As System.Windows.Forms.CheckedListBox
+    Friend WithEvents MainForm_Fill_Panel As System.Windows.Forms.Panel
+    Friend WithEvents uxDetachDBBut As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents uxAttachDBBut As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents uxUltraTabControl As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents UltraTabPageControl1 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents uxUltraExplorerBar As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar
+    Friend WithEvents UltraExplorerBarContainerControl1 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
+    Friend WithEvents UltraExplorerBarContainerControl3 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
+    Friend WithEvents UltraExplorerBarContainerControl7 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
+    Friend WithEvents UltraExplorerBarContainerControl2 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
+    Friend WithEvents uxBackupFolderTB As System.Windows.Forms.TextBox
+    Friend WithEvents uxSelectDBFolderButt As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents uxDBFolderTB As System.Windows.Forms.TextBox
+    Friend WithEvents uxFolderBrowserDialog As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents uxBackupFolderLB As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents uxTurnOffComputerAfterBackupChkB As System.Windows.Forms.CheckBox
+    Friend WithEvents uxBackupBut As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents uxSelectBackupFolderBut As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents uxDBCheckButt As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents uxRebuildIndexButt As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents uxCompressDataBaseButt As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UltraTabPageControl3 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents uxServerNameTB As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents uxSelectBackupScondFolderBut As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents uxBackupSecondFolderTB As System.Windows.Forms.TextBox
+    Friend WithEvents uxUseBackupSecondFolderChkB As System.Windows.Forms.CheckBox
+    Friend WithEvents uxRefreshButt As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents uxFindSQLServer As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents uxDatabaseUpgrade As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents uxUpdateLB As System.Windows.Forms.ListBox
+    Friend WithEvents UltraTabPageControl4 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents uxUpdateSugaLB As System.Windows.Forms.ListBox
+    Friend WithEvents uxDatabaseSugaUpgrade As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UltraExplorerBarContainerControl6 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
+    Friend WithEvents uxUseScheduleBackupUltraCheckEditor As Infragistics.Win.UltraWinEditors.UltraCheckEditor
+    Friend WithEvents uxScheduleBackupTimeDTP As System.Windows.Forms.DateTimePicker
+    Friend WithEvents uxUltraToolbarsManager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents _MainForm_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _MainForm_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _MainForm_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _MainForm_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents uxUse2ndBackupAsFileCopyChkB As System.Windows.Forms.CheckBox
+End Class
