@@ -4,7 +4,7 @@ Imports System.Management
 Imports Microsoft.SqlServer.Management.Smo
 Imports System.IO
 Imports System.ServiceProcess
-Imports MELNOLIA.ELNOREN.OKAdmin.XMLConfigManager
+Imports MELNOLIA.OKCHART.OKAdmin.XMLConfigManager
 
 
 Namespace ELNOREN.OKAdmin.Support

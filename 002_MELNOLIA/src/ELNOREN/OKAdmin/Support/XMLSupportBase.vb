@@ -1,4 +1,4 @@
-Imports MELNOLIA.ELNOREN.OKAdmin.XMLConfigManager
+Imports MELNOLIA.OKCHART.OKAdmin.XMLConfigManager
 
 Namespace ELNOREN.OKAdmin.Support
 
@@ -12,16 +12,16 @@ Namespace ELNOREN.OKAdmin.Support
 
 		Dim WithEvents FilePathSupport As New FilePathSupportBase
 
-		Dim _oKAdminConfigSetting As MELNOLIA.ELNOREN.OKAdmin.XMLConfigManager.ConfigSettings = Nothing
+		Dim _oKAdminConfigSetting As MELNOLIA.OKCHART.OKAdmin.XMLConfigManager.ConfigSettings = Nothing
 		''' <summary>
 		''' The settings object is created on first use and kept for the life of this instance. The
 		''' file name is read from FilePathSupport only at that moment, so later changes to it are
 		''' not picked up.
 		''' </summary>
-		Private ReadOnly Property OKAdminXMLConfigSetting() As MELNOLIA.ELNOREN.OKAdmin.XMLConfigManager.ConfigSettings
+		Private ReadOnly Property OKAdminXMLConfigSetting() As MELNOLIA.OKCHART.OKAdmin.XMLConfigManager.ConfigSettings
 			Get
 				If _oKAdminConfigSetting Is Nothing Then
-					_oKAdminConfigSetting = New MELNOLIA.ELNOREN.OKAdmin.XMLConfigManager.ConfigSettings(FilePathSupport.OKAdminConfigSettingFileName)
+					_oKAdminConfigSetting = New MELNOLIA.OKCHART.OKAdmin.XMLConfigManager.ConfigSettings(FilePathSupport.OKAdminConfigSettingFileName)
 				End If
 				Return _oKAdminConfigSetting
 			End Get
@@ -38,28 +38,28 @@ Namespace ELNOREN.OKAdmin.Support
 
 		Public Property DatabaseFolderNameXML() As String
 			Get
-				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.DatabaseFolderName)
+				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.DatabaseFolder)
 			End Get
 			Set(ByVal value As String)
-				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.DatabaseFolderName) = value
+				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.DatabaseFolder) = value
 			End Set
 		End Property
 
 		Public Property BackupFolderNameXML() As String
 			Get
-				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.BackupFolderName)
+				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.BackupFolder)
 			End Get
 			Set(ByVal value As String)
-				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.BackupFolderName) = value
+				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.BackupFolder) = value
 			End Set
 		End Property
 
 		Public Property BackupSecondFolderNameXML() As String
 			Get
-				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.BackupSecondFolderName)
+				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.BackupSecondFolder)
 			End Get
 			Set(ByVal value As String)
-				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.BackupSecondFolderName) = value
+				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.BackupSecondFolder) = value
 			End Set
 		End Property
 
@@ -78,36 +78,36 @@ Namespace ELNOREN.OKAdmin.Support
 
 		Public Property UseBackupSecondFolderAsCopyXML() As Boolean
 			Get
-				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.UseBackupSecondFolderAsCopy)
+				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.UseBackupSecondFolderAsFileCopy)
 			End Get
 			Set(ByVal value As Boolean)
-				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.UseBackupSecondFolderAsCopy) = value
+				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.UseBackupSecondFolderAsFileCopy) = value
 			End Set
 		End Property
 		Public Property TurnOffPCWhenBackupCompletedXML() As Boolean
 			Get
-				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.TurnOfPCWhenBackupCompleted)
+				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.TurnOffPCAfterBackupSuccess)
 			End Get
 			Set(ByVal value As Boolean)
-				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.TurnOfPCWhenBackupCompleted) = value
+				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.TurnOffPCAfterBackupSuccess) = value
 			End Set
 		End Property
 
 		Public Property DatabaseStructureUpdateServerXML() As String
 			Get
-				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.DatabaseStructureUpdateServer)
+				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.DBStructureUpdateServerName)
 			End Get
 			Set(ByVal value As String)
-				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.DatabaseStructureUpdateServer) = value
+				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.DBStructureUpdateServerName) = value
 			End Set
 		End Property
 
 		Public Property OKAdminUpdateServerXML() As String
 			Get
-				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.OKAdminUpdateServer)
+				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.OKAdminUpdateServerName)
 			End Get
 			Set(ByVal value As String)
-				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.OKAdminUpdateServer) = value
+				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.OKAdminUpdateServerName) = value
 			End Set
 		End Property
 
@@ -122,10 +122,10 @@ Namespace ELNOREN.OKAdmin.Support
 
 		Public Property ScheduleBackupFrequencyXML() As String
 			Get
-				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.ScheduleBackupFrequency)
+				Return OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.ScheduleBackupFrequncy)
 			End Get
 			Set(ByVal value As String)
-				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.ScheduleBackupFrequency) = value
+				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.ScheduleBackupFrequncy) = value
 			End Set
 		End Property
 
@@ -203,7 +203,7 @@ Namespace ELNOREN.OKAdmin.Support
 		Public Property BackupFileExtensionXML() As String
 			Get
 				Dim value As String
-				value = OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.BackupFileExtension)
+				value = OKAdminXMLConfigSetting.ReadSetting(ConfigSettings.ConfigKeyValueLists.BackupFileNameExtension)
 				' This comparison ignores case. For example, "ZIP" is returned as "config". A
 				' Nothing value throws at ToLower.
 				If value.ToLower = "zip" Or value.ToLower = "rar" Then
@@ -217,7 +217,7 @@ Namespace ELNOREN.OKAdmin.Support
 				If value.ToLower = "zip" Or value.ToLower = "rar" Then
 					value = "config"
 				End If
-				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.BackupFileExtension) = value
+				OKAdminXMLConfigSetting.WriteSetting(ConfigSettings.ConfigKeyValueLists.BackupFileNameExtension) = value
 			End Set
 		End Property
 

@@ -21,7 +21,7 @@ Public Class DBNameSupportBase
     ''' <summary>
     ''' Default property, so an instance can be indexed directly with a database name. An empty name
     ''' returns an empty string. Example: "Main" with "D:\Data" gives "D:\Data\Main.mdf", and
-    ''' "D:\Data\" gives the same path, because the backslash is never doubled.
+    ''' "D:\Data\" gives the same path, because the separator (\ on Windows, / on Linux) is never doubled.
     ''' </summary>
     Default Public ReadOnly Property GetDBFilePathNameForMDF(ByVal dbName As String, Optional ByVal dbFilePath As String = Nothing) As String
         Get
@@ -35,17 +35,17 @@ Public Class DBNameSupportBase
             ' non-empty, because .Last throws on an empty string.
             If dbFilePath Is Nothing Then
                 Dim folderDB As String = FilePathSupport.DBFullFilePath
-                If folderDB.Last.ToString = "\" Then
+                If folderDB.Last.ToString = IO.Path.DirectorySeparatorChar Then
                     dbFullFilepathName = folderDB & dbName
                 Else
-                    dbFullFilepathName = folderDB & "\" & dbName
+                    dbFullFilepathName = folderDB & IO.Path.DirectorySeparatorChar & dbName
                 End If
 
             Else
-                If dbFilePath.Last.ToString = "\" Then
+                If dbFilePath.Last.ToString = IO.Path.DirectorySeparatorChar Then
                     dbFullFilepathName = dbFilePath & dbName
                 Else
-                    dbFullFilepathName = dbFilePath & "\" & dbName
+                    dbFullFilepathName = dbFilePath & IO.Path.DirectorySeparatorChar & dbName
                 End If
 
             End If
@@ -68,16 +68,16 @@ Public Class DBNameSupportBase
             Dim dbFullFilepathName As String = String.Empty
             If dbFilePath Is Nothing Then
                 Dim folderDB As String = FilePathSupport.DBFullFilePath
-                If folderDB.Last.ToString = "\" Then
+                If folderDB.Last.ToString = IO.Path.DirectorySeparatorChar Then
                     dbFullFilepathName = folderDB & dbName
                 Else
-                    dbFullFilepathName = folderDB & "\" & dbName
+                    dbFullFilepathName = folderDB & IO.Path.DirectorySeparatorChar & dbName
                 End If
             Else
-                If dbFilePath.Last.ToString = "\" Then
+                If dbFilePath.Last.ToString = IO.Path.DirectorySeparatorChar Then
                     dbFullFilepathName = dbFilePath & dbName
                 Else
-                    dbFullFilepathName = dbFilePath & "\" & dbName
+                    dbFullFilepathName = dbFilePath & IO.Path.DirectorySeparatorChar & dbName
                 End If
             End If
             Return dbFullFilepathName & FilePathSupportBase.DB_TAIL_LDF
@@ -86,7 +86,7 @@ Public Class DBNameSupportBase
 
 
     ''' <summary>
-    ''' Returns a folder that always ends in a backslash, not a file path. When no folder is passed,
+    ''' Returns a folder that always ends in the OS path separator, not a file path. When no folder is passed,
     ''' the backup folder setting is used.
     ''' </summary>
     Public ReadOnly Property GetBackupFolderPath(Optional ByVal dbFilePath As String = Nothing) As String
@@ -95,17 +95,17 @@ Public Class DBNameSupportBase
             If dbFilePath Is Nothing Then
                 Dim xmlSupport As New XMLSupportBase
                 Dim folderBackup As String = xmlSupport.BackupFolderNameXML
-                If folderBackup.Last.ToString = "\" Then
+                If folderBackup.Last.ToString = IO.Path.DirectorySeparatorChar Then
                     retBackupFolder = folderBackup
                 Else
-                    retBackupFolder = folderBackup & "\"
+                    retBackupFolder = folderBackup & IO.Path.DirectorySeparatorChar
                 End If
 
             Else
-                If dbFilePath.Last.ToString = "\" Then
+                If dbFilePath.Last.ToString = IO.Path.DirectorySeparatorChar Then
                     retBackupFolder = dbFilePath
                 Else
-                    retBackupFolder = dbFilePath & "\"
+                    retBackupFolder = dbFilePath & IO.Path.DirectorySeparatorChar
                 End If
             End If
 
@@ -128,17 +128,17 @@ Public Class DBNameSupportBase
                 Dim xmlSupport As New XMLSupportBase
                 Dim folderBackup As String = xmlSupport.BackupFolderNameXML
 
-                If folderBackup.Last.ToString = "\" Then
+                If folderBackup.Last.ToString = IO.Path.DirectorySeparatorChar Then
                     retBackupFolder = folderBackup & dbName
                 Else
-                    retBackupFolder = folderBackup & "\" & dbName
+                    retBackupFolder = folderBackup & IO.Path.DirectorySeparatorChar & dbName
                 End If
 
             Else
-                If dbFilePath.Last.ToString = "\" Then
+                If dbFilePath.Last.ToString = IO.Path.DirectorySeparatorChar Then
                     retBackupFolder = dbFilePath & dbName
                 Else
-                    retBackupFolder = dbFilePath & "\" & dbName
+                    retBackupFolder = dbFilePath & IO.Path.DirectorySeparatorChar & dbName
                 End If
             End If
 
@@ -160,17 +160,17 @@ Public Class DBNameSupportBase
                 Dim xmlSupport As New XMLSupportBase
                 Dim folderBackup As String = xmlSupport.BackupSecondFolderNameXML
 
-                If folderBackup.Last.ToString = "\" Then
+                If folderBackup.Last.ToString = IO.Path.DirectorySeparatorChar Then
                     retBackupFolder = folderBackup & dbName
                 Else
-                    retBackupFolder = folderBackup & "\" & dbName
+                    retBackupFolder = folderBackup & IO.Path.DirectorySeparatorChar & dbName
                 End If
 
             Else
-                If dbFilePath.Last.ToString = "\" Then
+                If dbFilePath.Last.ToString = IO.Path.DirectorySeparatorChar Then
                     retBackupFolder = dbFilePath & dbName
                 Else
-                    retBackupFolder = dbFilePath & "\" & dbName
+                    retBackupFolder = dbFilePath & IO.Path.DirectorySeparatorChar & dbName
                 End If
             End If
 

@@ -32,11 +32,11 @@ Public Class FilePathSupportBase
             ' location applies to the next path that is built.
             Dim setNameFullpathname As New XMLConfigManager.ConfigSettings(OKUserFullFilePath & FILE_XMLCONFIGSETTING)
             Dim readstring As String
-            readstring = setNameFullpathname.ReadSetting(XMLConfigManager.ConfigSettings.ConfigKeyValueLists.DBLocation)
+            readstring = setNameFullpathname.ReadSetting(XMLConfigManager.ConfigSettings.ConfigKeyValueLists.DatabaseFolder)
 
-            ' Adds a trailing backslash so callers can append a file name directly.
-            If readstring.EndsWith("\") = False Then
-                readstring = readstring & "\"
+            ' Adds a trailing separator (\ on Windows) so callers can append a file name directly.
+            If readstring.EndsWith(IO.Path.DirectorySeparatorChar) = False Then
+                readstring = readstring & IO.Path.DirectorySeparatorChar
             End If
             Return readstring
         End Get
@@ -52,21 +52,33 @@ Public Class FilePathSupportBase
         End Get
     End Property
 
+    ''' <summary>
+    ''' Puts the OS root drive letter in front of a path that starts with ":". Where the OS has no
+    ''' drive letters (Mono on Linux), the folder named by %SystemDrive% takes the letter's place
+    ''' ("/" when it is not set) and "\" becomes "/", so the paths are real folders there too.
+    ''' </summary>
+    Private Function RootedPath(ByVal pathAfterDriveLetter As String) As String
+        If IO.Path.DirectorySeparatorChar = "\"c Then
+            Return UtilitySupport.OSRootDriveLetter & pathAfterDriveLetter
+        End If
+        Return Environment.GetEnvironmentVariable("SystemDrive") & pathAfterDriveLetter.Substring(1).Replace("\"c, IO.Path.DirectorySeparatorChar)
+    End Function
+
     Public ReadOnly Property DBDefaultFullFilePath() As String
         Get
-            Return UtilitySupport.OSRootDriveLetter & DEFAULT_DBFILEPATH
+            Return RootedPath(DEFAULT_DBFILEPATH)
         End Get
     End Property
 
     Public ReadOnly Property OKAdminFullFilePath As String
         Get
-            Return UtilitySupport.OSRootDriveLetter & PATH_PROGRAME_AND_DBMANAGER & "\"
+            Return RootedPath(PATH_PROGRAME_AND_DBMANAGER & "\")
         End Get
     End Property
 
     Public ReadOnly Property OKUserFullFilePath As String
         Get
-            Return UtilitySupport.OSRootDriveLetter & PATH_PROGRAME_DATAUSER & "\"
+            Return RootedPath(PATH_PROGRAME_DATAUSER & "\")
         End Get
     End Property
 
@@ -78,7 +90,7 @@ Public Class FilePathSupportBase
     End Property
     Public ReadOnly Property OKChartUpdateFullFolder As String
         Get
-            Return UtilitySupport.OSRootDriveLetter & PATH_PROGRAME & OKChartUpdateFolderConstant
+            Return RootedPath(PATH_PROGRAME & OKChartUpdateFolderConstant)
         End Get
     End Property
 
