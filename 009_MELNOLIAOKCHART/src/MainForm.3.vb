@@ -75,7 +75,7 @@ Partial Public Class MainForm
         Get
             ' SMO returns Nothing for a database name that is not in the collection. In that case
             ' the placeholder version is shown instead of failing.
-            Dim sugaDB As Database = srv.Databases.Item(OKChartDatabaseNames.Suga.ToString)
+            Dim sugaDB As Database = srv.Databases.Item(OKChartDatabaseNames.InsuPx.ToString)
             If (sugaDB Is Nothing) Then Return "0000.00.00"
             Try
 

@@ -19,7 +19,7 @@ Public Class SvrConnectedComputerListsForm
     ''' Returns 0 when the database, the setup row or a numeric value is absent.
     ''' </summary>
     Private Function Get동시접속최대값() As Integer
-        Dim eDatabase As Database = SQLServer.Databases(OKAdmin.Support.OKChartDatabaseNames.OKChart.ToString)
+        Dim eDatabase As Database = SQLServer.Databases(OKAdmin.Support.OKChartDatabaseNames.MasterDB.ToString)
 
         If eDatabase Is Nothing Then
             Return 0
@@ -42,7 +42,7 @@ Public Class SvrConnectedComputerListsForm
     End Function
 
     Private Sub ShowInformation()
-        Dim eDatabase As Database = SQLServer.Databases(OKAdmin.Support.OKChartDatabaseNames.OKChart.ToString)
+        Dim eDatabase As Database = SQLServer.Databases(OKAdmin.Support.OKChartDatabaseNames.MasterDB.ToString)
 
         Try
             Dim dts As DataSet = eDatabase.ExecuteWithResults("SELECT HS_Value FROM t_HospSetup WHERE HS_Key = '동시접속최대값'")
