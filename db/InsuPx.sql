@@ -1,0 +1,11 @@
+-- InsuPx: the fee schedule ("Suga"), replaced whole by the fee-schedule update (009 J3/J31).
+
+-- Fee-schedule version: 009 MainForm.3 LocalSugaVersion (SELECT VERSION FROM VERSION), one row
+-- whose text holds "(yymmdd배포)".
+CREATE TABLE [dbo].[VERSION] (
+  [VERSION] nvarchar(100) NULL
+);
+
+-- 009 LocalSugaVersion (version panel, J3/J31 fee-schedule update) reads exactly one row; this is
+-- the base version 2000.01.01, older than any published fee schedule.
+INSERT INTO [VERSION] ([VERSION]) VALUES (N'(000101배포)');

@@ -1,0 +1,1 @@
+-- Insurance: none of the project's SQL uses a table of this database; the script only makes init create it.
