@@ -70,7 +70,7 @@ Namespace AdapterManager
         End Function
 
         Private Shared Sub AddParameter(ByVal command As SqlCommand, ByVal name As String, ByVal column As DataColumn, ByVal version As DataRowVersion)
-            Dim parameter As New SqlParameter(name, Nothing) With {.SourceColumn = column.ColumnName, .SourceVersion = version}
+            Dim parameter As New SqlParameter() With {.ParameterName = name, .SourceColumn = column.ColumnName, .SourceVersion = version}
             If column.DataType Is GetType(Byte()) Then
                 parameter.SqlDbType = SqlDbType.VarBinary
                 parameter.Size = -1

@@ -39,9 +39,9 @@ Namespace DBUpdateHelper
             End Try
         End Function
 
-        ''' <summary>어댑터 매니저의 테이블을 키로만 찾아 덮어쓴다 (나중에 쓴 사람이 이긴다). 실패하면 예외.</summary>
+        ''' <summary>어댑터 매니저의 테이블 (그 이름이 없으면 첫 테이블)을 키로만 찾아 덮어쓴다 (나중에 쓴 사람이 이긴다). 실패하면 예외.</summary>
         Public Function SaveDS2DBConcurrencyOverwrite(ByVal ds As DataSet, ByRef am As SQLUpdatableAdapterManager, ByVal actionDescription As String, ByRef rowsAffected As Integer, ByVal tran As SqlTransaction) As Boolean
-            Dim table As DataTable = If(ds.Tables(am.TableName), ds.Tables(0))
+            Dim table As DataTable = If(ds.Tables.Contains(If(am.TableName, "")), ds.Tables(am.TableName), ds.Tables(0))
             rowsAffected = am.Update(table, True, tran)
             table.AcceptChanges()
             Return True
