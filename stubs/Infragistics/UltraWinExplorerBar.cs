@@ -17,8 +17,8 @@ namespace Infragistics.Win.UltraWinExplorerBar
 
         public UltraExplorerBar()
         {
-            AutoScroll = true;
             Groups = new UltraExplorerBarGroupsCollection(this);
+            AutoScroll = true;
         }
 
         public UltraExplorerBarGroupsCollection Groups { get; }
