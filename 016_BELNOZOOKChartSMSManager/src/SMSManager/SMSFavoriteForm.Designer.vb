@@ -24,6 +24,9 @@ Namespace SMSManager
         <System.Diagnostics.DebuggerStepThrough()> _
         Private Sub InitializeComponent()
             Me.grd문구 = New System.Windows.Forms.DataGridView()
+            Me.colTitle = New System.Windows.Forms.DataGridViewTextBoxColumn()
+            Me.colMessage = New System.Windows.Forms.DataGridViewTextBoxColumn()
+            Me.colFileName = New System.Windows.Forms.DataGridViewTextBoxColumn()
             Me.Panel1 = New System.Windows.Forms.Panel()
             Me.btnOK = New System.Windows.Forms.Button()
             Me.btnClose = New System.Windows.Forms.Button()
@@ -35,6 +38,7 @@ Namespace SMSManager
             '
             Me.grd문구.AllowUserToAddRows = False
             Me.grd문구.AllowUserToDeleteRows = False
+            Me.grd문구.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colTitle, Me.colMessage, Me.colFileName})
             Me.grd문구.AutoSizeRowsMode = System.Windows.Forms.DataGridViewAutoSizeRowsMode.AllCells
             Me.grd문구.DefaultCellStyle.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
             Me.grd문구.Dock = System.Windows.Forms.DockStyle.Fill
@@ -44,6 +48,27 @@ Namespace SMSManager
             Me.grd문구.RowHeadersVisible = False
             Me.grd문구.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
             Me.grd문구.TabIndex = 0
+            '
+            'colTitle
+            '
+            Me.colTitle.DataPropertyName = "Title"
+            Me.colTitle.HeaderText = "제목"
+            Me.colTitle.Name = "colTitle"
+            Me.colTitle.Width = 100
+            '
+            'colMessage
+            '
+            Me.colMessage.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+            Me.colMessage.DataPropertyName = "Message"
+            Me.colMessage.HeaderText = "문구"
+            Me.colMessage.Name = "colMessage"
+            '
+            'colFileName
+            '
+            Me.colFileName.DataPropertyName = "FileName"
+            Me.colFileName.HeaderText = "이미지"
+            Me.colFileName.Name = "colFileName"
+            Me.colFileName.Width = 90
             '
             'Panel1
             '
@@ -92,6 +117,9 @@ Namespace SMSManager
 
         End Sub
         Friend WithEvents grd문구 As System.Windows.Forms.DataGridView
+        Friend WithEvents colTitle As System.Windows.Forms.DataGridViewTextBoxColumn
+        Friend WithEvents colMessage As System.Windows.Forms.DataGridViewTextBoxColumn
+        Friend WithEvents colFileName As System.Windows.Forms.DataGridViewTextBoxColumn
         Friend WithEvents Panel1 As System.Windows.Forms.Panel
         Friend WithEvents btnOK As System.Windows.Forms.Button
         Friend WithEvents btnClose As System.Windows.Forms.Button

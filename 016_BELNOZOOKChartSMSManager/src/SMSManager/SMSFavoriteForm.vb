@@ -29,13 +29,9 @@ Namespace SMSManager
                       da As New SqlDataAdapter("SELECT PK, Title, Message, FileName, FileData FROM SMSFavorite ORDER BY Seq, PK", cn)
                     da.Fill(m_dtFavorite)
                 End Using
+                ' 열은 디자이너에 정한 제목, 문구, 이미지만 보인다.
+                grd문구.AutoGenerateColumns = False
                 grd문구.DataSource = m_dtFavorite
-                grd문구.Columns("PK").Visible = False
-                grd문구.Columns("FileData").Visible = False
-                grd문구.Columns("Title").HeaderText = "제목"
-                grd문구.Columns("Message").HeaderText = "문구"
-                grd문구.Columns("Message").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
-                grd문구.Columns("FileName").HeaderText = "이미지"
             Catch ex As Exception
                 OKChartMsgBox(ex.ToString, MsgBoxStyle.Information, "OKChart", NoticeLevel.Normal)
             End Try
