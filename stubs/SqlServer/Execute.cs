@@ -42,7 +42,7 @@ partial class Session
 
     static (int, string, byte) Describe(SqliteException x)
     {
-        var m = x.Message; int at = m.IndexOf(": ", StringComparison.Ordinal); var msg = at > 0 ? m[(at + 2)..] : m;
+        var msg = System.Text.RegularExpressions.Regex.Match(x.Message, @"^SQLite Error \d+: '(.*)'\.$", System.Text.RegularExpressions.RegexOptions.Singleline) is { Success: true } g ? g.Groups[1].Value : x.Message;
         if (msg.StartsWith("no such table: ")) return (208, $"Invalid object name '{msg[15..]}'.", 16);
         if (msg.StartsWith("no such column: ")) return (207, $"Invalid column name '{msg[16..]}'.", 16);
         if (msg.StartsWith("UNIQUE constraint failed")) return (2627, "Violation of PRIMARY KEY constraint. Cannot insert duplicate key. " + msg, 14);
@@ -87,6 +87,7 @@ partial class Session
             case "DBCC": Dbcc(t); return;
             case "KILL": Kill(t); return;
             case "EXEC": case "EXECUTE": Procedure(t); return;
+            case var p when p.StartsWith("SP_"): Procedure(t.Prepend(new Tok(T.Word, "EXEC")).ToList()); return;
             case "CREATE" when w1 == "DATABASE": CreateDatabase(t); return;
             case "CREATE" when w1 == "LOGIN": ChangeLogin(t, true); return;
             case "CREATE" when w1 == "TABLE": CreateTable(t); return;
@@ -219,6 +220,7 @@ partial class Session
             t = t.Take(values).Concat(Sql.Lex("(" + string.Join(", ", cols) + ")")).Concat(t.Skip(values)).ToList();
         }
         var sql = Translate(t);
+        if (Environment.GetEnvironmentVariable("SQLSTANDIN_TRACE") != null) Console.WriteLine($"spid {Spid}: {sql}");
         using var c = Command(sql);
         using var r = c.ExecuteReader();
         if (r.FieldCount == 0) { Done(t[0].Up switch { "INSERT" => 0xC3, "DELETE" => 0xC4, "UPDATE" => 0xC5, _ => 0 }, t[0].Up is "INSERT" or "DELETE" or "UPDATE" ? r.RecordsAffected : -1); return; }
@@ -228,7 +230,8 @@ partial class Session
     static ResultSet Read(SqliteDataReader r)
     {
         var rs = new ResultSet(); var decl = new string[r.FieldCount];
-        for (int i = 0; i < r.FieldCount; i++) { try { decl[i] = r.GetDataTypeName(i); } catch { } }
+        var schema = r.GetSchemaTable();
+        for (int i = 0; i < r.FieldCount; i++) decl[i] = schema.Rows[i]["DataTypeName"] as string;
         while (r.Read())
         {
             var row = new object[r.FieldCount]; r.GetValues(row); rs.Rows.Add(row);
@@ -255,7 +258,8 @@ partial class Session
             col.Kind = v switch
             {
                 long l => values.Any(x => x is long y && (y > int.MaxValue || y < int.MinValue)) ? Kind.Int8 : Kind.Int4,
-                double => Kind.Float, byte[] => Kind.VarBinary, _ => Kind.NVarChar,
+                double => Kind.Float, byte[] => Kind.VarBinary, string => Kind.NVarChar,
+                _ => decl == "INTEGER" ? Kind.Int4 : decl == "REAL" ? Kind.Float : Kind.NVarChar,
             };
         }
         else col.Kind = b switch

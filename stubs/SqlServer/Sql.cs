@@ -144,7 +144,7 @@ static class Sql
     static bool NewStatement(string word, string first, List<Tok> so)
     {
         var prev = so[^1].Up;
-        if (prev is "ON" or "(" or "UNION" or "ALL" or "EXCEPT" or "INTERSECT" or "AS" or "FOR") return false;
+        if (prev is "ON" or "WITH" or "(" or "UNION" or "ALL" or "EXCEPT" or "INTERSECT" or "AS" or "FOR") return false;
         return word switch
         {
             "SELECT" => !(first == "INSERT" && !so.Any(x => x.Is("VALUES"))),
