@@ -1,5 +1,5 @@
 Imports System.IO
-Imports KSI.OKChart.Tool
+Imports OBROTRA.OKChart.Tool
 Public Class TopMostForm
     Private _okAdminFullPathName As String
     Private _messageOption As String

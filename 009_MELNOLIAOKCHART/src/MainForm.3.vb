@@ -235,7 +235,7 @@ Partial Public Class MainForm
     Private ReadOnly Property GetUploadedFileVersion(ByVal versionFileName As String) As String
         Get
 
-            Return Me.OKChartHtmlUpdate.GetVersion(versionFileName)
+            Return Me.HtmlUpdate.GetVersion(versionFileName)
 
         End Get
     End Property
@@ -407,11 +407,11 @@ Partial Public Class MainForm
 
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        If Not OKChartHtmlUpdate Is Nothing Then
+        If Not _htmlUpdate Is Nothing Then
             ' The update object and its download handlers are released before the form goes away.
-            Me.OKChartHtmlUpdate.Dispose()
-            RemoveHandler Me.OKChartHtmlUpdate.OnCustomDownloadFileProgressChanged, AddressOf OnDownloadFileProgress
-            RemoveHandler Me.OKChartHtmlUpdate.OnCustomDownloadFileCompleted, AddressOf OnDownloadFileComplete
+            Me._htmlUpdate.Dispose()
+            RemoveHandler Me._htmlUpdate.OnCustomDownloadFileProgressChanged, AddressOf OnDownloadFileProgress
+            RemoveHandler Me._htmlUpdate.OnCustomDownloadFileCompleted, AddressOf OnDownloadFileComplete
         End If
 
         If Not _utilitySupport Is Nothing Then

@@ -13,20 +13,6 @@ Imports Microsoft.SqlServer.Management.Smo
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Passed to OKChartCustomMsgBox as the file-stream repair prompt, so its line breaks and
-    ''' emphasis are written as HTML tags.
-    ''' </summary>
-    Private Const OKMsg파일스트림파일수리const As String = _
-    "파일스트림 사진 데이터베이스 파일에 문제가 발견되었습니다.<br/><br/>" & vbCr & vbLf & _
-     "         파일 수리를 진행하시겠습니까?<br/><br/> " & vbCr & vbLf & _
-     "         <span style=""color:Red; font-style:normal; font-weight:bold;"">&edsp;" & vbCr & vbLf & _
-     "        (파일 수리시 문제가된 파일은 삭제가 됩니다.)</span><br/>" & vbCr & vbLf & _
-     "        <span style=""color:Red; font-weight:bold;"">" & vbCr & vbLf & _
-     "        (반드시 파일스트림 수리전 모든 컴퓨터에서 " & vbCr & vbLf & _
-     "        <span style=""background-color:Yellow;"">" & vbCr & vbLf & _
-     "        <span style=""text-decoration: none;"">OK차트</span> 종료</span>" & vbCr & vbLf & _
-     "            후 진행하십시오.)</span>&edsp;<br/><br/> "
 
     ''' <summary>
     ''' Tests the typed server name. On success it stores the name and refreshes the database

@@ -16,27 +16,6 @@ Imports Microsoft.SqlServer.Management.WMI
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-#Region "Private Class Variables"
-
-#Region "DB Structure Version Update"
-
-    Private Const OKMsg구조업Const As String = "새로운 DB구조({0})가 있습니다.&edsp;<br/> 
-                    <span style=""font-weight:bold;""> 
-                    <span style=""color:Red;"">반드시 모든 컴퓨터에서 
-                    <span style=""background-color:Yellow;"">
-                    <span style=""text-decoration: none;"">OK차트</span> 종료</span> 후 DB구조 업데이트를 진행하십시오.
-                    </span></span><br/><br/> DB구조 업데이트를 진행하시겠습니까?"
-    Private Const OKMsg구조업같은버전있을때const As String = "현재 DB구조({0}) 최신 구조입니다. <br/>
-                그래도 DB구조 업데이트를 진행하시겠습니까?<br/><br/>
-                <span style=""color:Red; font-weight:bold;"">
-                (반드시 DB구조 업데이트 전 모든 컴퓨터에서 
-                <span style=""background-color:Yellow;"">
-                <span style=""text-decoration: none;"">OK차트</span> 종료</span> 
-                 후 진행하십시오.)</span>"
-
-#End Region
-
-#End Region
 
 #Region "Methods"
 

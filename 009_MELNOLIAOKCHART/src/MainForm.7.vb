@@ -46,7 +46,7 @@ Partial Public Class MainForm
         End If
         Try
             'SQLServer가 연결되었으므로 첨부된 데이터베이스가 이상없이 붙어있는지 확인한다. Main OKAdmin, 만약 없으면 탈출
-            Dim mainOKDBList As Collection(Of String) = GetAttachedOKDBNames(mainServer)
+            Dim mainOKDBList As StringCollection = GetAttachedOKDBNames(mainServer)
             Dim enums As Array = System.Enum.GetValues(GetType(OKChartDatabaseNames))
             If mainOKDBList.Count < enums.Length Then
                 Return 0
@@ -82,7 +82,7 @@ Partial Public Class MainForm
                         End If
 
                         'File Download
-                        WebClientRef.DownloadFile("sugaFiles.zip", downLoadSugaZipName)
+                        HtmlUpdate.DownloadFile("sugaFiles.zip", downLoadSugaZipName)
                         If System.IO.File.Exists(downLoadSugaZipName) Then
                             Dim zip As New Zip
                             Dim unzipTempFolder As String = downLoadSugaZipName.Remove(downLoadSugaZipName.Length - 4).ToString.Trim
@@ -239,7 +239,7 @@ upgrade:
                     End If
 
                     'File Download
-                    WebClientRef.DownloadFile("sugaFiles.zip", downLoadSugaZipName)
+                    HtmlUpdate.DownloadFile("sugaFiles.zip", downLoadSugaZipName)
 
                     If System.IO.File.Exists(downLoadSugaZipName) Then
                         Me.uxUpdateSugaLB.Items.Add(String.Format("수가파일 압축해제", UpdateSugaString))
@@ -343,7 +343,7 @@ upgrade:
         End If
 
         '서버관리자버전 가져오기
-        updateVersionString = WebClientRef.GetVersion("OKNetAdminVersion.txt")
+        updateVersionString = HtmlUpdate.GetVersion("OKNetAdminVersion.txt")
         Dim webComVersion As System.Version
 
         If updateVersionString Is Nothing OrElse updateVersionString = String.Empty Then
@@ -393,7 +393,7 @@ upgrade:
                         End If
 
                         'File Download
-                        WebClientRef.DownloadFile("OKNetAdminSetup.exe", downLoadOKAdminSetupFile)
+                        HtmlUpdate.DownloadFile("OKNetAdminSetup.exe", downLoadOKAdminSetupFile)
 
                         If System.IO.File.Exists(downLoadOKAdminSetupFile) Then
                             Try

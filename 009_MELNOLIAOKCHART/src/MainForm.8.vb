@@ -3,18 +3,14 @@ Imports System.Net.NetworkInformation
 Imports System.ServiceProcess
 Imports System.IO
 
-Imports KSI.Tool
-Imports KSI.OKChart.Tool
+Imports OBROTRA.Tool
+Imports OBROTRA.OKChart.Tool
 
 Imports Microsoft.SqlServer.Management.Smo
 
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' {0} takes the exception text in AddDBLogs.
-    ''' </summary>
-    Const OKMsgDBLogs데이터베이스만들기오류const As String = "<span style=""font-weight:bold;"">DBLogs</span> 데이터베이스를 생성 할 수 없습니다. <br/><br/>" & vbCrLf & "         이유 : {0} &edsp;&edsp;"
 
 #Region " Private methods "
 

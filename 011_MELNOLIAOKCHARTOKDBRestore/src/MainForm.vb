@@ -20,7 +20,7 @@ Public Class MainForm
 	Private _oKSecure As OKSecureBase = Nothing
 
 	Private Sub InitializeUI()
-		Me.uxBackupFileLV.View = View.Details
+		Me.uxBackupFileLV.View = System.Windows.Forms.View.Details
 		Me.uxBackupFileLV.CheckBoxes = False
 		Me.uxBackupFileLV.GridLines = True
 		Me.uxBackupFileLV.FullRowSelect = True
