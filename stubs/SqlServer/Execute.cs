@@ -224,19 +224,17 @@ partial class Session
         using var c = Command(sql);
         using var r = c.ExecuteReader();
         if (r.FieldCount == 0) { Done(t[0].Up switch { "INSERT" => 0xC3, "DELETE" => 0xC4, "UPDATE" => 0xC5, _ => 0 }, t[0].Up is "INSERT" or "DELETE" or "UPDATE" ? r.RecordsAffected : -1); return; }
-        Rows(Read(r));
+        Rows(Read(r, sql));
     }
 
-    static ResultSet Read(SqliteDataReader r)
+    ResultSet Read(SqliteDataReader r, string sql)
     {
         var rs = new ResultSet(); var decl = new string[r.FieldCount];
-        var schema = r.GetSchemaTable();
-        for (int i = 0; i < r.FieldCount; i++) decl[i] = schema.Rows[i]["DataTypeName"] as string;
-        while (r.Read())
-        {
-            var row = new object[r.FieldCount]; r.GetValues(row); rs.Rows.Add(row);
-            for (int i = 0; i < r.FieldCount; i++) if (decl[i] == null || decl[i] == "BLOB") { try { decl[i] = r.GetDataTypeName(i); } catch { } }
-        }
+        // The declared type as the CREATE TABLE wrote it (Microsoft.Data.Sqlite's own view drops the length).
+        if (SQLitePCL.raw.sqlite3_prepare_v2(Conn.Handle, sql, out var stmt) == 0)
+            using (stmt)
+                for (int i = 0; i < r.FieldCount; i++) decl[i] = SQLitePCL.raw.sqlite3_column_decltype(stmt, i).utf8_to_string();
+        while (r.Read()) { var row = new object[r.FieldCount]; r.GetValues(row); rs.Rows.Add(row); }
         for (int i = 0; i < r.FieldCount; i++)
         {
             var col = TypeOf(decl[i] ?? "", rs.Rows.Select(x => x[i]));
@@ -251,15 +249,13 @@ partial class Session
     {
         var col = new Col(); var d = decl.ToLowerInvariant(); var b = d.Split('(', ' ')[0];
         var args = d.Contains('(') ? d.Split('(', ')')[1].Split(',') : Array.Empty<string>();
-        bool upper = decl.Length > 0 && decl == decl.ToUpperInvariant() && decl != "INT";
-        if (upper || b == "")
+        if (b == "")
         {
             var v = values.FirstOrDefault(x => x is not DBNull && x != null);
             col.Kind = v switch
             {
                 long l => values.Any(x => x is long y && (y > int.MaxValue || y < int.MinValue)) ? Kind.Int8 : Kind.Int4,
-                double => Kind.Float, byte[] => Kind.VarBinary, string => Kind.NVarChar,
-                _ => decl == "INTEGER" ? Kind.Int4 : decl == "REAL" ? Kind.Float : Kind.NVarChar,
+                double => Kind.Float, byte[] => Kind.VarBinary, _ => Kind.NVarChar,
             };
         }
         else col.Kind = b switch
@@ -274,7 +270,7 @@ partial class Session
         {
             int limit = col.Kind == Kind.NVarChar ? 4000 : 8000;
             col.Size = args.Length > 0 && int.TryParse(args[0], out var n) ? n : limit;
-            col.Max = d.Contains("max") || b.Contains("text") || b == "image" || col.Size > limit || upper || b == "" ||
+            col.Max = d.Contains("max") || b.Contains("text") || b == "image" || col.Size > limit || b == "" ||
                       values.Any(v => v is string s ? s.Length > col.Size : v is byte[] a && a.Length > col.Size);
         }
         return col;
@@ -302,6 +298,7 @@ partial class Session
     string Translate(List<Tok> src)
     {
         var t = src.ToList();
+        Sql.KeepNames(t);
         Sql.Concat(t, n => pars.TryGetValue(n, out var v) && v is string);
         var o = new List<Tok>(); var limits = new List<(int Depth, string N)>(); int depth = 0;
         Tok Raw(string s) => new(T.Word, s);

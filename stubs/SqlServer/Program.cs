@@ -56,8 +56,10 @@ static class Server
         foreach (var script in Directory.GetFiles(schema ?? "db", "*.sql").OrderBy(f => f))
         {
             var name = Path.GetFileNameWithoutExtension(script);
+            if (Find(name) != null) { Console.WriteLine($"{name}: already there, left as it is"); continue; }
             var s = new Session(0, null) { Login = "sa" };
-            s.Batch($"IF DB_ID(N'{name}') IS NULL CREATE DATABASE [{name}]");
+            var file = Path.Combine(DataFolder, name);
+            s.Batch($"CREATE DATABASE [{name}] ON (NAME = {name}, FILENAME = N'{file}.mdf') LOG ON (NAME = {name}_log, FILENAME = N'{file}.ldf')");
             s.Batch("USE [" + name + "]");
             foreach (var batch in System.Text.RegularExpressions.Regex.Split(File.ReadAllText(script), @"^\s*GO\s*$",
                          System.Text.RegularExpressions.RegexOptions.Multiline | System.Text.RegularExpressions.RegexOptions.IgnoreCase))

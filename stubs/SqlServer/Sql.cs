@@ -217,6 +217,33 @@ static class Sql
         }
     }
 
+    static readonly string[] ListEnds = { "FROM", "INTO", "WHERE", "GROUP", "ORDER", "UNION", "HAVING", "EXCEPT", "INTERSECT" };
+
+    /// <summary>SQL Server names a result column as the select list writes it; SQLite uses the declared name: add AS.</summary>
+    public static void KeepNames(List<Tok> t)
+    {
+        for (int i = 0; i < t.Count; i++)
+        {
+            if (!t[i].Is("SELECT")) continue;
+            int j = i + 1;
+            if (j < t.Count && (t[j].Is("DISTINCT") || t[j].Is("ALL"))) j++;
+            if (j + 1 < t.Count && t[j].Is("TOP")) j += t[j + 1].Is("(") ? 4 : 2;
+            var items = new List<(int Start, int End)>(); int start = j, d = 0;
+            for (; j <= t.Count; j++)
+            {
+                bool end = j == t.Count || (d == 0 && (t[j].Is(")") || t[j].Is(";") || ListEnds.Any(t[j].Is)));
+                if (end || (d == 0 && t[j].Is(","))) { items.Add((start, j)); start = j + 1; if (end) break; continue; }
+                if (t[j].Is("(")) d++; else if (t[j].Is(")")) d--;
+            }
+            for (int k = items.Count - 1; k >= 0; k--)
+            {
+                var (a, b) = items[k];
+                bool bare = (b - a == 1 && t[a].IsName && !t[a].Is("NULL")) || (b - a == 3 && t[a].IsName && t[a + 1].Is(".") && t[a + 2].IsName);
+                if (bare) t.InsertRange(b, new[] { new Tok(T.Word, "AS"), new Tok(T.QName, t[b - 1].Text) });
+            }
+        }
+    }
+
     public static string Canon(DateTime d) =>
         d.TimeOfDay == TimeSpan.Zero ? d.ToString("yyyy-MM-dd") : d.ToString(d.Millisecond == 0 ? "yyyy-MM-dd HH:mm:ss" : "yyyy-MM-dd HH:mm:ss.fff");
 
