@@ -42,10 +42,19 @@ Public Class Utility
 
     ''' <summary>
     ''' Repairs the database with DBCC CHECKDB REPAIR_ALLOW_DATA_LOSS, which deletes what cannot be
-    ''' repaired. The database is in single-user mode for the repair. Errors go to the caller.
+    ''' repaired. The database is in single-user mode for the repair. The repair reports the errors
+    ''' it found as errors even when it fixed them, so a check afterwards decides: errors that are
+    ''' still there go to the caller.
     ''' </summary>
     Public Sub DbccCheckTableRepair(ByVal srv As Server, ByVal dbName As String)
-        srv.Databases(dbName).ExecuteWithResults("ALTER DATABASE CURRENT SET SINGLE_USER WITH ROLLBACK IMMEDIATE; DBCC CHECKDB (0, REPAIR_ALLOW_DATA_LOSS) WITH NO_INFOMSGS; ALTER DATABASE CURRENT SET MULTI_USER")
+        Try
+            srv.Databases(dbName).ExecuteWithResults("ALTER DATABASE CURRENT SET SINGLE_USER WITH ROLLBACK IMMEDIATE; DBCC CHECKDB (0, REPAIR_ALLOW_DATA_LOSS) WITH NO_INFOMSGS; ALTER DATABASE CURRENT SET MULTI_USER")
+        Catch ex As FailedOperationException
+        End Try
+        Dim remaining As StringCollection = DBCCCheckDBResult(srv, New StringCollection From {dbName})
+        If remaining.Count > 0 Then
+            Throw New InvalidOperationException(String.Join(vbCrLf, remaining.Cast(Of String)))
+        End If
     End Sub
 
     ''' <summary>
