@@ -28,6 +28,7 @@ partial class Session
                 _ => (50000, e.Message, (byte)16),
             };
             Errors.Add($"{number}: {message}");
+            if (Spid > 0) Console.WriteLine($"spid {Spid}: error {number}: {message}");
             FlushDone();
             W.Message(true, number, cls, message);
             W.Done(2, 0, 0);
@@ -358,7 +359,7 @@ partial class Session
                     switch (k.Up)
                     {
                         case "GETDATE": case "SYSDATETIME": case "CURRENT_TIMESTAMP":
-                            o.Add(Raw("strftime('%Y-%m-%d %H:%M:%f','now','localtime')")); i = close; continue;
+                            o.Add(Raw("strftime('%Y-%m-%d %H:%M:%S','now','localtime')")); i = close; continue;
                         case "SCOPE_IDENTITY": case "IDENT_CURRENT": o.Add(Raw("last_insert_rowid()")); i = close; continue;
                         case "ISNULL": o.Add(Raw("ifnull")); continue;
                         case "SUBSTRING": o.Add(Raw("substr")); continue;
