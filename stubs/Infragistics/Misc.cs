@@ -22,7 +22,7 @@ namespace Infragistics.Win.Misc
         public DefaultableBoolean UseOsThemes { get; set; }
     }
 
-    public class UltraLabel : Label
+    public partial class UltraLabel : Label
     {
         Appearance appearance;
 
@@ -34,7 +34,7 @@ namespace Infragistics.Win.Misc
         public System.Drawing.Color ImageTransparentColor { get; set; }
     }
 
-    public class UltraGroupBox : GroupBox, ISupportInitialize
+    public partial class UltraGroupBox : GroupBox, ISupportInitialize
     {
         public Appearance HeaderAppearance { get; set; }
         public GroupBoxViewStyle ViewStyle { get; set; }

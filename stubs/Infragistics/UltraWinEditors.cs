@@ -6,7 +6,7 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinEditors
 {
-    public class UltraCheckEditor : CheckBox, ISupportInitialize
+    public partial class UltraCheckEditor : CheckBox, ISupportInitialize
     {
         public event EventHandler CheckedValueChanged;
 

@@ -10,7 +10,7 @@ namespace Infragistics.Win.UltraWinTabControl
 {
     public enum ViewStyle { Default }
 
-    public class UltraTabControl : TabControl, ISupportInitialize
+    public partial class UltraTabControl : TabControl, ISupportInitialize
     {
         readonly List<Control> shared = new List<Control>();
 
@@ -36,10 +36,10 @@ namespace Infragistics.Win.UltraWinTabControl
         {
             if (SharedControlsPage != null)
                 foreach (Control c in SharedControlsPage.Controls) shared.Add(c);
-            if (SelectedTab == null) return;
+            if (base.SelectedTab == null) return;
             foreach (var c in shared)
             {
-                SelectedTab.Controls.Add(c);
+                base.SelectedTab.Controls.Add(c);
                 c.BringToFront();
             }
         }
@@ -56,7 +56,7 @@ namespace Infragistics.Win.UltraWinTabControl
         }
     }
 
-    public class UltraTabsCollection : List<UltraTab>
+    public partial class UltraTabsCollection : List<UltraTab>
     {
         readonly UltraTabControl control;
 
@@ -74,7 +74,7 @@ namespace Infragistics.Win.UltraWinTabControl
         }
     }
 
-    public class UltraTab
+    public partial class UltraTab
     {
         UltraTabPageControl page;
         string text;

@@ -15,12 +15,12 @@ namespace Infragistics.Win
     public enum GradientStyle { Default, Vertical }
     public enum TextTrimming { Default, EllipsisCharacter }
 
-    public class FontData
+    public partial class FontData
     {
         public string BoldAsString { get; set; }
     }
 
-    public class Appearance
+    public partial class Appearance
     {
         readonly List<Control> owners = new List<Control>();
         Color backColor, foreColor;
