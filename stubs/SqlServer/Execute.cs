@@ -25,6 +25,7 @@ partial class Session
             {
                 SqlError x => (x.Number, x.Message, x.Class),
                 SqliteException x => Describe(x),
+                InvalidOperationException x when x.Message.StartsWith("Must add values") => (137, "Must declare the scalar variable. " + x.Message, (byte)15),
                 _ => (50000, e.Message, (byte)16),
             };
             Errors.Add($"{number}: {message}");
@@ -131,6 +132,11 @@ partial class Session
             conn.CreateFunction("TSQL_RIGHT", (string s, long n) => s?[(int)Math.Max(0, s.Length - n)..]);
             conn.CreateFunction("DATEADD", (string part, long n, object v) => Sql.TryDate(v, out var d) ? Sql.Canon(AddPart(d, part, n)) : null);
             conn.CreateFunction("DATEDIFF", (string part, object a, object b) => Sql.TryDate(a, out var x) && Sql.TryDate(b, out var y) ? DiffPart(x, y, part) : (object)null);
+            conn.CreateFunction("DATEPART", (string part, object v) => Sql.TryDate(v, out var d) ? (object)(long)(part.ToLowerInvariant() switch
+            {
+                "year" or "yy" or "yyyy" => d.Year, "month" or "mm" or "m" => d.Month, "hour" or "hh" => d.Hour, "minute" or "mi" or "n" => d.Minute,
+                "second" or "ss" or "s" => d.Second, "weekday" or "dw" => (int)d.DayOfWeek + 1, _ => d.Day,
+            }) : null);
             conn.CreateFunction("SUSER_SNAME", () => Login);
             conn.CreateFunction("HOST_NAME", () => Host);
             foreach (var sql in new[]
