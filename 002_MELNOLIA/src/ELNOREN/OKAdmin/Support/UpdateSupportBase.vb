@@ -23,7 +23,7 @@ Namespace ELNOREN.OKAdmin.Support
 
                 If srv.Databases(i).IsSystemObject = False Then
 
-                    For Each name In System.Enum.GetNames(GetType(ElnoRenDatabaseNames))
+                    For Each name In System.Enum.GetNames(GetType(OKChartDatabaseNames))
 
                         If LCase(dbName.ToString) = LCase(name) Then
                             Return True
