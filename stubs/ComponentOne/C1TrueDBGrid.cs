@@ -11,8 +11,8 @@ using System.Windows.Forms;
 
 namespace C1.Win.C1TrueDBGrid
 {
-    public enum VisualStyle { Custom, System, Office2007Blue, Office2007Black, Office2007Silver }
-    public enum MarqueeEnum { DottedCellBorder, SolidCellBorder, HighlightCell, HighlightRow, HighlightRowRaiseCell, NoMarquee, FloatingEditor, DottedRowBorder }
+    public enum VisualStyle { Custom, System, Office2003, Office2007Blue, Office2007Black, Office2007Silver }
+    public enum MarqueeEnum { FixedSingle, DottedCellBorder, SolidCellBorder, HighlightCell, HighlightRow, HighlightRowRaiseCell, NoMarquee, FloatingEditor, DottedRowBorder }
     public enum AlignHorzEnum { General, Near, Center, Far, Justify }
     public enum AlignVertEnum { Top, Center, Bottom }
 
@@ -79,9 +79,10 @@ namespace C1.Win.C1TrueDBGrid
         public enum MeasurementDeviceEnum { Screen, Printer }
         public MeasurementDeviceEnum MeasurementDevice { get; set; }
         public string MeasurementPrinterName { get; set; }
+        public System.Drawing.Printing.PageSettings PageSettings { get; set; }
     }
 
-    public class C1TrueDBGrid : DataGridView
+    public partial class C1TrueDBGrid : DataGridView
     {
         public C1TrueDBGrid()
         {

@@ -9,7 +9,7 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.Misc
 {
-    public enum GroupBoxBorderStyle { Default, Rectangular, RoundedSoft }
+    public enum GroupBoxBorderStyle { Default, Rectangular, RoundedSoft, Etched, Rounded, Office2003Control }
 
     public partial class UltraLabel
     {
@@ -42,7 +42,7 @@ namespace Infragistics.Win.UltraWinEditors
     }
 
     // The combo editor: its items are value list items; Value is the selected item's DataValue.
-    public class UltraComboEditor : ComboBox, ISupportInitialize
+    public partial class UltraComboEditor : ComboBox, ISupportInitialize
     {
         public UltraComboEditor() { Items = new ValueListItemsCollection(this); }
 
@@ -79,7 +79,7 @@ namespace Infragistics.Win.UltraWinEditors
         internal ComboBox.ObjectCollection BaseItems { get { return base.Items; } }
     }
 
-    public class ValueListItemsCollection : Collection<ValueListItem>
+    public partial class ValueListItemsCollection : Collection<ValueListItem>
     {
         readonly UltraComboEditor owner;
 

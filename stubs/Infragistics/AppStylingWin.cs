@@ -58,7 +58,6 @@ namespace Infragistics.Win
     public class AppearanceBase : Appearance, IDisposable
     {
         public System.Drawing.Image ImageBackgroundDisabled { get; set; }
-        public Alpha ThemedElementAlpha { get; set; }
         public void Dispose() { }
     }
 
@@ -155,6 +154,7 @@ namespace Infragistics.Win
     // An item of a value list (the drop-down of a combo editor): the value and the text shown.
     public class ValueListItem
     {
+        public ValueListItem() { }
         public ValueListItem(object dataValue, string displayText)
         {
             DataValue = dataValue;

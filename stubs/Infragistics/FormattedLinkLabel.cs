@@ -7,7 +7,7 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.FormattedLinkLabel
 {
-    public class UltraFormattedLinkLabel : Label
+    public partial class UltraFormattedLinkLabel : Label
     {
         object value;
 

@@ -6,9 +6,9 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.Misc
 {
-    public enum GroupBoxViewStyle { Default }
+    public enum GroupBoxViewStyle { Default, Office2003 }
 
-    public class UltraButton : Button
+    public partial class UltraButton : Button
     {
         Appearance appearance;
 

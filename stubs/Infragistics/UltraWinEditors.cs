@@ -20,7 +20,7 @@ namespace Infragistics.Win.UltraWinEditors
         public void EndInit() { }
     }
 
-    public class UltraTextEditor : TextBox, ISupportInitialize
+    public partial class UltraTextEditor : TextBox, ISupportInitialize
     {
         Appearance appearance;
 

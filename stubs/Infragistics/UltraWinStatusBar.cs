@@ -6,11 +6,12 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinStatusBar
 {
-    public enum ViewStyle { Default }
+    public enum ViewStyle { Default, Office2003, Office2007, VisualStudio2005, WindowsXP }
+    public enum ResizeStyle { Default, None, VisibleGrip }
     public enum PanelStyle { Text, Progress }
     public enum PanelSizingMode { Automatic, Adjustable, Fixed }
 
-    public class UltraStatusBar : StatusStrip, ISupportInitialize
+    public partial class UltraStatusBar : StatusStrip, ISupportInitialize
     {
         public UltraStatusBar() { Panels = new StatusPanelsCollection(this); }
 
@@ -20,7 +21,7 @@ namespace Infragistics.Win.UltraWinStatusBar
         public void EndInit() { }
     }
 
-    public class StatusPanelsCollection
+    public partial class StatusPanelsCollection
     {
         readonly UltraStatusBar bar;
         readonly List<UltraStatusPanel> panels = new List<UltraStatusPanel>();
@@ -44,7 +45,7 @@ namespace Infragistics.Win.UltraWinStatusBar
         }
     }
 
-    public class UltraStatusPanel
+    public partial class UltraStatusPanel
     {
         internal readonly ToolStripItem Item;
 

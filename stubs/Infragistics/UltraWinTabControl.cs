@@ -8,7 +8,7 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinTabControl
 {
-    public enum ViewStyle { Default }
+    public enum ViewStyle { Default, Office2003 }
 
     public partial class UltraTabControl : TabControl, ISupportInitialize
     {
@@ -67,9 +67,10 @@ namespace Infragistics.Win.UltraWinTabControl
             foreach (var tab in tabs)
             {
                 Add(tab);
+                tab.Owner = control;
                 if (tab.TabPage == null) continue;
                 control.TabPages.Remove(tab.TabPage);
-                control.TabPages.Add(tab.TabPage);
+                if (tab.Visible) control.TabPages.Add(tab.TabPage);
             }
         }
     }

@@ -20,7 +20,7 @@ namespace Infragistics.Win.UltraWinToolTip
         public void SetUltraToolTip(Control control, UltraToolTipInfo info) { toolTip.SetToolTip(control, info.ToolTipText); }
     }
 
-    public class UltraToolTipInfo
+    public partial class UltraToolTipInfo
     {
         public string ToolTipText { get; set; }
     }

@@ -25,7 +25,16 @@ namespace Infragistics.Win.UltraWinToolbars
         public ToolBase Tool { get; }
     }
 
-    public class ToolsCollection : List<ToolBase> { }
+    public class ToolsCollection : List<ToolBase>
+    {
+        // Places the manager's tool of that key (e.g. on a popup menu).
+        public ToolBase AddTool(string key)
+        {
+            var tool = new ButtonTool(key);
+            Add(tool);
+            return tool;
+        }
+    }
     public class UltraToolbarsCollection : List<UltraToolbar> { }
 
     public class UltraToolbarsManager : Component, ISupportInitialize
@@ -62,6 +71,13 @@ namespace Infragistics.Win.UltraWinToolbars
             if (top != null) top.Height = menu.PreferredSize.Height;
             var form = DockWithinContainer as Form;
             if (form != null) form.MainMenuStrip = menu;
+        }
+
+        // The drop-down of the popup menu tool of that key, as a drop-down button shows it.
+        internal ToolStripDropDown PopupMenu(string key)
+        {
+            var popup = Tools.Find(t => t.Key == key) as PopupMenuTool;
+            return popup == null ? null : MenuItem(popup).DropDown;
         }
 
         ToolStripMenuItem MenuItem(ToolBase placed)
@@ -127,6 +143,7 @@ namespace Infragistics.Win.UltraWinToolbars
 
         public string Key { get; }
         public SharedProps SharedPropsInternal { get; } = new SharedProps();
+        public SharedProps SharedProps { get { return SharedPropsInternal; } }
     }
 
     public class ButtonTool : ToolBase

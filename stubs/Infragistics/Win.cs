@@ -10,10 +10,10 @@ namespace Infragistics.Win
 {
     // Values the designers set by name; a value set by number (CType(20, ...)) is kept as it is.
     public enum DefaultableBoolean { Default, True, False }
-    public enum UIElementButtonStyle { Default, AppCommandButton, VistaButton, WindowsForwardButton }
-    public enum UIElementBorderStyle { Default, Solid }
-    public enum GradientStyle { Default, Vertical }
-    public enum TextTrimming { Default, EllipsisCharacter }
+    public enum UIElementButtonStyle { Default, AppCommandButton, VistaButton, WindowsForwardButton, AutoEdit, Borderless, Button3DFlat, ButtonSoft, FlatBorderless, Office2003, Office2003Button, Office2010TabItemButton, OfficeXP2003ToolbarButton, Rounded2, SideRaised, ToolbarItem, VisualStudio2005Button, WindowsVista, WindowsVistaButton, WindowsXPCommandButton }
+    public enum UIElementBorderStyle { Default, Solid, None, Dotted, Etched, Rounded4, RoundedSoft, Single, TwoColor, WindowsVista }
+    public enum GradientStyle { Default, Vertical, None, Horizontal, ForwardDiagonal }
+    public enum TextTrimming { Default, EllipsisCharacter, None, Character, Word }
 
     public partial class FontData
     {
