@@ -185,7 +185,7 @@ partial class Session
                         if ((long)cmd.ExecuteScalar() == 0) throw new SqlError(2501, $"Cannot find a table or object with the name \"{table}\". Check the system catalog.");
                         cmd.CommandText = $"SELECT count(*) FROM {new Tok(T.QName, table)}"; rows = (long)cmd.ExecuteScalar();
                     }
-                    if (args.Any(a => a.Any(x => x.Up.StartsWith("REPAIR")))) { cmd.CommandText = "VACUUM"; cmd.ExecuteNonQuery(); }
+                    if (args.Any(a => a.Any(x => x.Up.StartsWith("REPAIR")))) { cmd.CommandText = "REINDEX"; cmd.ExecuteNonQuery(); }
                     cmd.CommandText = table == null ? "PRAGMA integrity_check" : $"PRAGMA integrity_check({new Tok(T.QName, table)})";
                     using var r = cmd.ExecuteReader();
                     while (r.Read()) if (r.GetString(0) != "ok") problems.Add(r.GetString(0));
