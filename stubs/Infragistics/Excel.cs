@@ -27,9 +27,9 @@ namespace Infragistics.Documents.Excel
             {
                 const string ss = "urn:schemas-microsoft-com:office:spreadsheet";
                 w.WriteProcessingInstruction("mso-application", "progid=\"Excel.Sheet\"");
-                w.WriteStartElement("Workbook", ss);
+                w.WriteStartElement("", "Workbook", ss);
                 w.WriteAttributeString("xmlns", "ss", null, ss);
-                w.WriteStartElement("Styles", ss);
+                w.WriteStartElement("", "Styles", ss);
                 var styles = new List<WorksheetCellFormat>();
                 foreach (var sheet in Worksheets)
                     foreach (var row in sheet.Rows.All)
@@ -37,45 +37,45 @@ namespace Infragistics.Documents.Excel
                 for (int i = 0; i < styles.Count; i++)
                 {
                     var f = styles[i];
-                    w.WriteStartElement("Style", ss);
-                    w.WriteAttributeString("ID", ss, "s" + i);
+                    w.WriteStartElement("", "Style", ss);
+                    w.WriteAttributeString("ss", "ID", ss, "s" + i);
                     if (f.VerticalAlignment != VerticalCellAlignment.Default)
                     {
-                        w.WriteStartElement("Alignment", ss);
-                        w.WriteAttributeString("Vertical", ss, f.VerticalAlignment.ToString());
+                        w.WriteStartElement("", "Alignment", ss);
+                        w.WriteAttributeString("ss", "Vertical", ss, f.VerticalAlignment.ToString());
                         w.WriteEndElement();
                     }
-                    w.WriteStartElement("Font", ss);
-                    if (f.Font.Bold == ExcelDefaultableBoolean.True) w.WriteAttributeString("Bold", ss, "1");
-                    if (f.Font.Height > 0) w.WriteAttributeString("Size", ss, (f.Font.Height / 20.0).ToString(CultureInfo.InvariantCulture));
+                    w.WriteStartElement("", "Font", ss);
+                    if (f.Font.Bold == ExcelDefaultableBoolean.True) w.WriteAttributeString("ss", "Bold", ss, "1");
+                    if (f.Font.Height > 0) w.WriteAttributeString("ss", "Size", ss, (f.Font.Height / 20.0).ToString(CultureInfo.InvariantCulture));
                     w.WriteEndElement();
                     w.WriteEndElement();
                 }
                 w.WriteEndElement();
                 foreach (var sheet in Worksheets)
                 {
-                    w.WriteStartElement("Worksheet", ss);
-                    w.WriteAttributeString("Name", ss, sheet.Name);
-                    w.WriteStartElement("Table", ss);
+                    w.WriteStartElement("", "Worksheet", ss);
+                    w.WriteAttributeString("ss", "Name", ss, sheet.Name);
+                    w.WriteStartElement("", "Table", ss);
                     int next = 0;
                     foreach (var row in sheet.Rows.All)
                     {
-                        w.WriteStartElement("Row", ss);
-                        if (row.Index != next) w.WriteAttributeString("Index", ss, (row.Index + 1).ToString());
+                        w.WriteStartElement("", "Row", ss);
+                        if (row.Index != next) w.WriteAttributeString("ss", "Index", ss, (row.Index + 1).ToString());
                         next = row.Index + 1;
-                        if (row.Height > 0) w.WriteAttributeString("Height", ss, (row.Height / 20.0).ToString(CultureInfo.InvariantCulture));
-                        if (row.StyleId != null) w.WriteAttributeString("StyleID", ss, row.StyleId);
+                        if (row.Height > 0) w.WriteAttributeString("ss", "Height", ss, (row.Height / 20.0).ToString(CultureInfo.InvariantCulture));
+                        if (row.StyleId != null) w.WriteAttributeString("ss", "StyleID", ss, row.StyleId);
                         int nextCell = 0;
                         foreach (var cell in row.Cells.All)
                         {
-                            w.WriteStartElement("Cell", ss);
-                            if (cell.Key != nextCell) w.WriteAttributeString("Index", ss, (cell.Key + 1).ToString());
+                            w.WriteStartElement("", "Cell", ss);
+                            if (cell.Key != nextCell) w.WriteAttributeString("ss", "Index", ss, (cell.Key + 1).ToString());
                             nextCell = cell.Key + 1;
-                            if (row.StyleId != null) w.WriteAttributeString("StyleID", ss, row.StyleId);
-                            w.WriteStartElement("Data", ss);
+                            if (row.StyleId != null) w.WriteAttributeString("ss", "StyleID", ss, row.StyleId);
+                            w.WriteStartElement("", "Data", ss);
                             var v = cell.Value.Value;
                             bool number = v is int || v is long || v is short || v is decimal || v is double || v is float || v is byte;
-                            w.WriteAttributeString("Type", ss, number ? "Number" : "String");
+                            w.WriteAttributeString("ss", "Type", ss, number ? "Number" : "String");
                             w.WriteString(number ? Convert.ToString(v, CultureInfo.InvariantCulture) : v is DateTime ? ((DateTime)v).ToString("yyyy-MM-dd HH:mm:ss") : Convert.ToString(v));
                             w.WriteEndElement();
                             w.WriteEndElement();
