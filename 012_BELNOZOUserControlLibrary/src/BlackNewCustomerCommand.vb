@@ -3,8 +3,8 @@ Option Strict On
 
 Public Class BlackNewCustomerCommand
 
-    Public WriteOnly Property FullConnectionFactory As KSI.DBConnection.DBConnectionFactory
-        Set(value As KSI.DBConnection.DBConnectionFactory)
+    Public WriteOnly Property FullConnectionFactory As OBROTRA.DBConnection.DBConnectionFactory
+        Set(value As OBROTRA.DBConnection.DBConnectionFactory)
             G_OKChartCF = value
         End Set
     End Property

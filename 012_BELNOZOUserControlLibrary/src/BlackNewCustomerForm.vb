@@ -1,5 +1,5 @@
-Imports KSI.OKChart.Tool.OKChartCustomMsgBox
-Imports KSI.Tool.KeyBoardHandler
+Imports OBROTRA.OKChart.Tool.OKChartCustomMsgBox
+Imports OBROTRA.Tool.KeyBoardHandler
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.FormattedLinkLabel
 Friend Class BlackNewCustomerForm

@@ -1,9 +1,9 @@
 Imports System.Text
 Imports BELNOZO.CommonLibrary
-Imports KSI.AdapterManager
-Imports KSI.DBUpdateHelper
-Imports KSI.OKChart.Tool
-Imports KSI.Tool
+Imports OBROTRA.AdapterManager
+Imports OBROTRA.DBUpdateHelper
+Imports OBROTRA.OKChart.Tool
+Imports OBROTRA.Tool
 Public Class EnviromentIODAO
 
     Dim database As New DataBaseLibrary

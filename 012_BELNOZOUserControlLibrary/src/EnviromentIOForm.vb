@@ -1,5 +1,5 @@
-Imports KSI.DBConnection
-Imports KSI.OKChart.Tool
+Imports OBROTRA.DBConnection
+Imports OBROTRA.OKChart.Tool
 Public Class EnviromentIOForm
 
     ''' <summary>

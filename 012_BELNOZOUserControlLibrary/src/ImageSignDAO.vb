@@ -1,8 +1,8 @@
 Imports BELNOZO.CommonLibrary
-Imports KSI.OKChart.Tool
+Imports OBROTRA.OKChart.Tool
 Imports System.Data.SqlClient
-Imports KSI.AdapterManager
-Imports KSI.DBUpdateHelper
+Imports OBROTRA.AdapterManager
+Imports OBROTRA.DBUpdateHelper
 Imports System.Text
 
 Friend Class ImageSignDAO

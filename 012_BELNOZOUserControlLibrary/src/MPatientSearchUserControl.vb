@@ -1,12 +1,12 @@
 Imports BELNOZO.CommonLibrary
 Imports Infragistics.Win.UltraWinGrid
-Imports KSI.OKChart.Tool
+Imports OBROTRA.OKChart.Tool
 
 
 Public Class MPatientSearchUserControl
     Public Event btnDSelect(sender As Object, e As MPatientSearchEventArgs)
-    Public WriteOnly Property FullConnectionFactory As KSI.DBConnection.DBConnectionFactory
-        Set(value As KSI.DBConnection.DBConnectionFactory)
+    Public WriteOnly Property FullConnectionFactory As OBROTRA.DBConnection.DBConnectionFactory
+        Set(value As OBROTRA.DBConnection.DBConnectionFactory)
             G_OKChartCF = value
         End Set
     End Property

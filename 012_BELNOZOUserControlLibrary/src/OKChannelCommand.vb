@@ -1,9 +1,9 @@
-Imports KSI.DBConnection
-Imports KSI.OKChart.Tool
+Imports OBROTRA.DBConnection
+Imports OBROTRA.OKChart.Tool
 Public Class OKChannelCommand
     Private WithEvents m_OKChannel As OKChannelMirrorForm '오케이채널미러폼
-    Public WriteOnly Property FullConnectionFactory As KSI.DBConnection.DBConnectionFactory
-        Set(value As KSI.DBConnection.DBConnectionFactory)
+    Public WriteOnly Property FullConnectionFactory As OBROTRA.DBConnection.DBConnectionFactory
+        Set(value As OBROTRA.DBConnection.DBConnectionFactory)
             G_OKChartCF = value
         End Set
     End Property
@@ -13,7 +13,7 @@ Public Class OKChannelCommand
             Dim M_Beacon As String = ""
             ' FullConnectionFactory must be set first. Any exception here or below is swallowed,
             ' and the caller only gets False.
-            Dim dbHelper As New KSI.Tool.UserSetting.DatabaseUserSetting(G_OKChartCF.GetConnection("MasterDB"), "T_HOSPSETUP")
+            Dim dbHelper As New OBROTRA.Tool.UserSetting.DatabaseUserSetting(G_OKChartCF.GetConnection("MasterDB"), "T_HOSPSETUP")
             dbHelper.GetSetting("BELNOZO-BEACONMAJOR", M_Beacon, "")
             ' Only a non-empty key opens the window. A whitespace-only key counts as set.
             If M_Beacon.Length > 0 Then

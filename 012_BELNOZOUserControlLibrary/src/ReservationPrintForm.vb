@@ -1,5 +1,5 @@
-Imports KSI.OKChart.Tool.UserSetting
-Imports KSI.OKChart.Tool
+Imports OBROTRA.OKChart.Tool.UserSetting
+Imports OBROTRA.OKChart.Tool
 
 Friend Class ReservationPrintForm
 
@@ -56,7 +56,7 @@ Friend Class ReservationPrintForm
         Dim fnt12 As New Font("굴림체", 11, FontStyle.Regular, GraphicsUnit.Point)
         Dim fnt13 As New Font("굴림체", 10, FontStyle.Regular, GraphicsUnit.Point)
 
-        Dim CustomPrintDocument As New KSI.CustomC1PrintPreviewControl.UDPC1PrintDocumentManager4POS
+        Dim CustomPrintDocument As New OBROTRA.CustomC1PrintPreviewControl.UDPC1PrintDocumentManager4POS
 
         CustomPrintDocument.P출력내용.Children.Add(New C1.C1Preview.RenderText("예 약 확 인" & vbNewLine & vbNewLine, fnt10, C1.C1Preview.AlignHorzEnum.Center))
         CustomPrintDocument.P출력내용.Children.Add(New C1.C1Preview.RenderText(Me.Func환자예약문자열() & vbNewLine, fnt11))
@@ -76,7 +76,7 @@ Friend Class ReservationPrintForm
         If IntTarget = 0 Then
             strFuc = ReceiptPrinter.GetReciptPrintDeviceName()
         Else
-            strFuc = KSI.Tool.SystemInfo.GetDefaultPrinterName()
+            strFuc = OBROTRA.Tool.SystemInfo.GetDefaultPrinterName()
         End If
         ' Only the default printer gets a 150mm width; the receipt printer keeps the document's
         ' own width.

@@ -21,7 +21,7 @@ Public Class RoadNameAddressUserControl
     ''' </summary>
     Public WriteOnly Property FullConnectionFactory As OBROTRA.DBConnection.DBConnectionFactory
         Set(value As OBROTRA.DBConnection.DBConnectionFactory)
-            BELNOZO.CommonLibrary.LibraryModule.G_OKChartCF = value
+            LibraryModule.G_OKChartCF = value
         End Set
     End Property
     Friend WriteOnly Property SetSearcTextBox()

@@ -1,6 +1,6 @@
-Imports KSI.Tool.KeyBoardHandler
-Imports KSI.DBConnection
-Imports KSI.OKChart.Tool.OKChartCustomMsgBox
+Imports OBROTRA.Tool.KeyBoardHandler
+Imports OBROTRA.DBConnection
+Imports OBROTRA.OKChart.Tool.OKChartCustomMsgBox
 
 Public Class ShortCutZipCodeForm
 
@@ -25,8 +25,8 @@ Public Class ShortCutZipCodeForm
 #End Region
 
 #Region "Public Property - KSI.DBConnection Property"
-    Public WriteOnly Property FullConnectionFactory() As KSI.DBConnection.DBConnectionFactory
-        Set(value As KSI.DBConnection.DBConnectionFactory)
+    Public WriteOnly Property FullConnectionFactory() As OBROTRA.DBConnection.DBConnectionFactory
+        Set(value As OBROTRA.DBConnection.DBConnectionFactory)
             G_OKChartCF = value
         End Set
     End Property
@@ -62,15 +62,15 @@ Public Class ShortCutZipCodeForm
     '/ CommonLibrary에 포함된 KeyHandler Module 함수로 중첩이유로 Public -> Friend로 바꾸어야 한다
     Friend Sub EnterFocusMove()
         ' Called once from Load; calling it again would attach every handler a second time.
-        AddHandler txt단축주소이름.KeyDown, AddressOf KSI.Tool.KeyBoardHandler.CtrlKeyDownReturn2Tab
-        AddHandler txt우편번호.KeyDown, AddressOf KSI.Tool.KeyBoardHandler.CtrlKeyDownReturn2Tab
-        AddHandler txt주소.KeyDown, AddressOf KSI.Tool.KeyBoardHandler.CtrlKeyDownReturn2Tab
+        AddHandler txt단축주소이름.KeyDown, AddressOf OBROTRA.Tool.KeyBoardHandler.CtrlKeyDownReturn2Tab
+        AddHandler txt우편번호.KeyDown, AddressOf OBROTRA.Tool.KeyBoardHandler.CtrlKeyDownReturn2Tab
+        AddHandler txt주소.KeyDown, AddressOf OBROTRA.Tool.KeyBoardHandler.CtrlKeyDownReturn2Tab
 
-        AddHandler btn추가.PreviewKeyDown, AddressOf KSI.Tool.KeyBoardHandler.PreviewKeyDownButtonEnterInput
-        AddHandler btn추가.KeyDown, AddressOf KSI.Tool.KeyBoardHandler.CtrlKeyDownReturn2Tab
+        AddHandler btn추가.PreviewKeyDown, AddressOf OBROTRA.Tool.KeyBoardHandler.PreviewKeyDownButtonEnterInput
+        AddHandler btn추가.KeyDown, AddressOf OBROTRA.Tool.KeyBoardHandler.CtrlKeyDownReturn2Tab
 
-        AddHandler btn삭제.PreviewKeyDown, AddressOf KSI.Tool.KeyBoardHandler.PreviewKeyDownButtonEnterInput
-        AddHandler btn삭제.KeyDown, AddressOf KSI.Tool.KeyBoardHandler.CtrlKeyDownReturn2Tab
+        AddHandler btn삭제.PreviewKeyDown, AddressOf OBROTRA.Tool.KeyBoardHandler.PreviewKeyDownButtonEnterInput
+        AddHandler btn삭제.KeyDown, AddressOf OBROTRA.Tool.KeyBoardHandler.CtrlKeyDownReturn2Tab
     End Sub
 
     ''' <summary>

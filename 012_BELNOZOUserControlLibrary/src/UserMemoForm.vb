@@ -1,9 +1,9 @@
-Imports KSI.Tool.WinCtrlPosition
-Imports KSI.Tool.SaveLoadFormPosition
+Imports OBROTRA.Tool.WinCtrlPosition
+Imports OBROTRA.Tool.SaveLoadFormPosition
 Imports BELNOZO.CommonLibrary
-Imports KSI.DBConnection
-Imports KSI.OKChart.Tool.OKChartCustomMsgBox
-Imports KSI.NA.Tool.UltraGridColumnResize
+Imports OBROTRA.DBConnection
+Imports OBROTRA.OKChart.Tool.OKChartCustomMsgBox
+Imports OBROTRA.NA.Tool.UltraGridColumnResize
 
 ''' <summary>
 ''' Shows one user's memos in a grid with the selected memo's rich text beside it. Every reload

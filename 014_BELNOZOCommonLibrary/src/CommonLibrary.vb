@@ -1,6 +1,10 @@
+Imports Infragistics.Win.UltraWinEditors
+
 ''' <summary>여러 화면이 함께 쓰는 작은 도구들.</summary>
 Public Class CommonLibrary
     Private Shared m_Instance As CommonLibrary
+    Private m_StartDate As UltraDateTimeEditor
+    Private m_EndDate As UltraDateTimeEditor
 
     Public Shared Function GetInstance() As CommonLibrary
         If m_Instance Is Nothing Then m_Instance = New CommonLibrary()
@@ -28,4 +32,20 @@ Public Class CommonLibrary
         If number Is Nothing OrElse number.Length < 3 Then Return False
         Return Array.IndexOf(New String() {"010", "011", "016", "017", "018", "019"}, number.Substring(0, 3)) >= 0
     End Function
+
+    ''' <summary>기간의 시작, 끝 편집기를 기억한다. 호출한 쪽이 두 편집기의 ValueChanged에 StartValueChanged, EndValueChanged를 건다.</summary>
+    Public Sub DateEventSetting(ByVal startDate As UltraDateTimeEditor, ByVal endDate As UltraDateTimeEditor)
+        m_StartDate = startDate
+        m_EndDate = endDate
+    End Sub
+
+    ''' <summary>시작이 끝보다 늦어지면 끝을 시작에 맞춘다.</summary>
+    Public Sub StartValueChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If CDate(m_StartDate.Value) > CDate(m_EndDate.Value) Then m_EndDate.Value = m_StartDate.Value
+    End Sub
+
+    ''' <summary>끝이 시작보다 일러지면 시작을 끝에 맞춘다.</summary>
+    Public Sub EndValueChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If CDate(m_EndDate.Value) < CDate(m_StartDate.Value) Then m_StartDate.Value = m_EndDate.Value
+    End Sub
 End Class

@@ -33,7 +33,6 @@ Public Class DataBaseLibrary
         If updatable Then
             Dim key As DataColumn = table.Columns(keyColumn)
             table.PrimaryKey = {key}
-            key.ReadOnly = False
             key.AutoIncrement = True
             key.AutoIncrementSeed = -1
             key.AutoIncrementStep = -1

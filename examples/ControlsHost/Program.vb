@@ -1,0 +1,113 @@
+''' <summary>
+''' Example host of the controls library: makes the connection factory for the SQL Server (first
+''' argument, or the stand-in on 127.0.0.1,1433), hands it to the library's entry points, and opens
+''' each public control and dialog from a list (double-click or Enter).
+''' </summary>
+Module Program
+    Private cf As OBROTRA.DBConnection.DBConnectionFactory
+
+    Sub Main(ByVal args As String())
+        Application.EnableVisualStyles()
+        cf = New OBROTRA.DBConnection.DBConnectionFactory(If(args.Length > 0, args(0), "Data Source=127.0.0.1,1433;User ID=sa;Password=<sa-password>"))
+
+        Dim entries As New Dictionary(Of String, Action) From {
+            {"BlackNewCustomerCommand: 신환 경고 명단", Sub() Call New BlackNewCustomerCommand With {.FullConnectionFactory = cf}.BlackNewCustomerShowDialog()},
+            {"GenDrugAmountCommand: 용량 관리", Sub() Call New GenDrugAmountCommand With {.FullConnectionFactory = cf}.ShowGenDrugAmountManager()},
+            {"GenDrugAmountCommand: 용량 선택", Sub() Call New GenDrugAmountCommand With {.FullConnectionFactory = cf}.SelectGenDrugAmount()},
+            {"OKChannelCommand: 비콘 알림", Sub() Call New OKChannelCommand With {.FullConnectionFactory = cf}.DesktopAlertStart()},
+            {"OtherPeopleAccountInfoCommand: 가족 소계 (환자 1)", Sub() Call New OtherPeopleAccountInfoCommand With {.FullConnectionFactory = cf}.OtherPeopleAccountInfoShowDialog(1)},
+            {"ReservationPrintCommand: 예약증 출력", Sub() Call New ReservationPrintCommand With {.FullConnectionFactory = cf}.ReservationPrintShowDialog("홍길동", Format(Today, "yyyy-MM-dd"), "10:00")},
+            {"RoadNameAddressCommand: 주소 검색", Sub() Call New RoadNameAddressCommand With {.FullConnectionFactory = cf}.SearchAddress("세종대로")},
+            {"EnviromentIOForm", Sub() Call New EnviromentIOForm With {.FullConnectionFactory = cf}.ShowDialog()},
+            {"GrpMsgEnvironmentForm", Sub() Call New GrpMsgEnvironmentForm With {.FullConnectionFactory = cf}.ShowDialog()},
+            {"SMSDeliveryEnvironmentForm", Sub() Call New SMSDeliveryEnvironmentForm With {.FullConnectionFactory = cf}.ShowDialog()},
+            {"SMSNewPatientEnvironmentForm", Sub() Call New SMSNewPatientEnvironmentForm With {.FullConnectionFactory = cf}.ShowDialog()},
+            {"ShortCutZipCodeForm", Sub() Call New ShortCutZipCodeForm With {.FullConnectionFactory = cf}.ShowDialog()},
+            {"UserMemoForm", Sub() Call New UserMemoForm With {.FullConnectionFactory = cf, .UserID = "admin"}.ShowDialog()},
+            {"VIPChangeForm", Sub() Call New VIPChangeForm With {.FullConnectionFactory = cf}.ShowDialog()},
+            {"ZipCodeForm", Sub() Call New ZipCodeForm With {.FullConnectionFactory = cf}.ShowDialog()},
+            {"SMTForm", Sub() Call New SMTForm().ShowDialog()},
+            {"CapsLockControlComponent", Sub() ShowControl(CapsLockBox())},
+            {"CustomerImageSignUserControl", Sub() ShowControl(New CustomerImageSignUserControl())},
+            {"DictionaryComboBoxUserControl", Sub() ShowControl(LoadedDictionaryCombo())},
+            {"DictionaryListBoxComponent", Sub() ShowControl(LoadedDictionaryList())},
+            {"DictionaryMasterUserControl", Sub() ShowControl(LoadedDictionaryMaster())},
+            {"EnviromentIOUserControl", Sub() ShowControl(Loaded(New EnviromentIOUserControl With {.FullConnectionFactory = cf}, Sub(c) c.LoadInformation()))},
+            {"GrpMsgUserControl", Sub() ShowControl(Loaded(New GrpMsgUserControl With {.FullConnectionFactory = cf}, Sub(c) c.LoadInformation()))},
+            {"ImageSignUserControl", Sub() ShowControl(New ImageSignUserControl With {.FullConnectionFactory = cf})},
+            {"InfraGridColumsButtonUserControl", Sub() ShowControl(ColumnsButtonWithGrid())},
+            {"MPatientSearchUserControl", Sub() ShowControl(Loaded(New MPatientSearchUserControl With {.FullConnectionFactory = cf}, Sub(c) c.SearchCustomer("")))},
+            {"NoticeBoardUserControl", Sub() ShowControl(Loaded(New NoticeBoardUserControl With {.FullConnectionFactory = cf}, Sub(c) c.LoadInformation()))},
+            {"ReservationTxtBoxComponent", Sub() ShowControl(Loaded(New ReservationTxtBoxComponent With {.FullConnectionFactory = cf}, Sub(c) c.SetCustomerPK(1)))},
+            {"RoadNameAddressUserControl", Sub() ShowControl(New RoadNameAddressUserControl With {.FullConnectionFactory = cf})},
+            {"RoadNameAddress2UserControl", Sub() ShowControl(New RoadNameAddress2UserControl())},
+            {"ZipCodeUserControl", Sub() ShowControl(New ZipCodeUserControl With {.FullConnectionFactory = cf})}}
+
+        Dim list As New ListBox With {.Dock = DockStyle.Fill, .IntegralHeight = False}
+        list.Items.AddRange(New List(Of String)(entries.Keys).ToArray())
+        Dim open As Action = Sub()
+                                 If list.SelectedItem Is Nothing Then Return
+                                 Try
+                                     entries(CStr(list.SelectedItem)).Invoke()
+                                 Catch ex As Exception
+                                     MessageBox.Show(ex.ToString(), CStr(list.SelectedItem))
+                                 End Try
+                             End Sub
+        AddHandler list.DoubleClick, Sub() open()
+        AddHandler list.KeyDown, Sub(sender, e) If e.KeyCode = Keys.Enter Then open()
+        Dim main As New Form With {.Text = "BELNOZO.UserControlLibrary 예제", .Size = New Size(420, 640)}
+        main.Controls.Add(list)
+        Application.Run(main)
+    End Sub
+
+    Private Function Loaded(Of T As Control)(ByVal control As T, ByVal load As Action(Of T)) As T
+        load(control)
+        Return control
+    End Function
+
+    Private Function LoadedDictionaryCombo() As Control
+        Dim combo As New DictionaryComboBoxUserControl With {.FullConnectionFactory = cf, .GroupKey = "예제"}
+        combo.LoadInformation()
+        Return combo
+    End Function
+
+    Private Function LoadedDictionaryList() As Control
+        Dim list As New DictionaryListBoxComponent With {.FullConnectionFactory = cf, .GroupKey = "예제"}
+        list.LoadInformation()
+        Return list
+    End Function
+
+    Private Function LoadedDictionaryMaster() As Control
+        Dim master As New DictionaryMasterUserControl With {.FullConnectionFactory = cf}
+        master.LoadInformation("예제")
+        Return master
+    End Function
+
+    ''' <summary>A password box with the Caps Lock hint on it.</summary>
+    Private Function CapsLockBox() As Control
+        Dim box As New TextBox With {.PasswordChar = "*"c}
+        Dim hint As New CapsLockControlComponent With {.pCapsLockControl = box}
+        Return box
+    End Function
+
+    ''' <summary>A small grid with the 컬럼설정 button above it.</summary>
+    Private Function ColumnsButtonWithGrid() As Control
+        Dim table As New DataTable()
+        table.Columns.Add("이름") : table.Columns.Add("전화")
+        table.Rows.Add("홍길동", "010-1234-5678")
+        Dim grid As New Infragistics.Win.UltraWinGrid.UltraGrid With {.Dock = DockStyle.Fill}
+        grid.SetDataBinding(table, "")
+        Dim panel As New Panel()
+        panel.Controls.Add(grid)
+        panel.Controls.Add(New InfraGridColumsButtonUserControl With {.Dock = DockStyle.Top, .TargetGrid = grid, .TargetGridColumnsName = New ArrayList From {"이름", "전화"}})
+        Return panel
+    End Function
+
+    Private Sub ShowControl(ByVal control As Control)
+        Using frm As New Form With {.Text = control.GetType().Name, .Size = New Size(800, 600)}
+            control.Dock = DockStyle.Fill
+            frm.Controls.Add(control)
+            frm.ShowDialog()
+        End Using
+    End Sub
+End Module
