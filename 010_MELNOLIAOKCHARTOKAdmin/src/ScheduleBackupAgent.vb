@@ -46,7 +46,7 @@ Public Module ScheduleBackupAgent
     ''' 시간("@"로 나뉜 일곱 개, "@"가 없으면 모든 요일에 같은 시간). 매시간: 정시 중 시각이 간격으로
     ''' 나누어떨어질 때.
     ''' </summary>
-    Friend Function IsBackupDue(ByVal xml As XMLSupportBase, ByVal at As DateTime) As Boolean
+    Public Function IsBackupDue(ByVal xml As XMLSupportBase, ByVal at As DateTime) As Boolean
         Select Case xml.ScheduleBackupFrequencyXML
             Case "매일"
                 Dim second As String() = xml.ScheduleBackupTimeSecondXML.Split("#"c)
@@ -71,12 +71,15 @@ Public Module ScheduleBackupAgent
     ''' 매시간 백업은 DBCC 검사 없이, 매일과 매주 백업은 검사 후 백업한다.
     ''' </summary>
     Private Sub RunScheduledBackup(ByVal hourly As Boolean)
+        Dim started As DateTime = DateTime.Now.AddSeconds(-2)
         Try
             If hourly Then
                 _backup.RunBackupWithoutDBCCCheckDB(True)
             Else
                 _backup.RunBackup()
             End If
+            ' 연결이 안 되거나 DB가 모두 붙어 있지 않으면 백업은 아무것도 만들지 않고 끝나므로 알리지 않는다.
+            If Not New DirectoryInfo(New DBNameSupportBase().GetBackupFolderPath(Nothing)).GetFiles("*(예약백업)*").Any(Function(f) f.LastWriteTime >= started) Then Return
             _backup.displayNotifierPopup("예약백업 작업을 마쳤습니다. (" & DateTime.Now.ToShortTimeString() & ")", "OK차트 예약백업")
         Catch ex As Exception
             _backup.displayNotifierPopup(ex.Message, "OK차트 예약백업 오류")
