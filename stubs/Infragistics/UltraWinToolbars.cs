@@ -77,7 +77,10 @@ namespace Infragistics.Win.UltraWinToolbars
         internal ToolStripDropDown PopupMenu(string key)
         {
             var popup = Tools.Find(t => t.Key == key) as PopupMenuTool;
-            return popup == null ? null : MenuItem(popup).DropDown;
+            if (popup == null) return null;
+            var menu = new ContextMenuStrip();
+            foreach (var sub in popup.Tools) menu.Items.Add(MenuItem(sub));
+            return menu;
         }
 
         ToolStripMenuItem MenuItem(ToolBase placed)
