@@ -321,7 +321,7 @@ Partial Public Class MainForm
                                                      OKChartCustomMsgBox.NoticeLevel.Information)
             If msgResult = MsgBoxResult.Yes Then
                 ' Ends with a separator because the backup file names are appended directly.
-                Dim basicPxBundlePxFolder As String = "C:\OKChartNet\일반 및 묶음 DB백업\"
+                Dim basicPxBundlePxFolder As String = New FilePathSupportBase().RootedPath(":\OKChartNet\일반 및 묶음 DB백업\")
                 If Directory.Exists(basicPxBundlePxFolder) = False Then
                     Directory.CreateDirectory(basicPxBundlePxFolder)
                 Else
@@ -355,7 +355,7 @@ Partial Public Class MainForm
                                            "", _
                                            OKChartCustomMsgBox.NoticeLevel.Warning)
             If msgResult = MsgBoxResult.Yes Then
-                Dim basicPxBundlePxFolder As String = "C:\OKChartNet\일반 및 묶음 DB백업\"
+                Dim basicPxBundlePxFolder As String = New FilePathSupportBase().RootedPath(":\OKChartNet\일반 및 묶음 DB백업\")
                 Dim FBD As FolderBrowserDialog = New FolderBrowserDialog
                 FBD.SelectedPath = basicPxBundlePxFolder
                 If FBD.ShowDialog = DialogResult.OK Then

@@ -448,6 +448,10 @@ Partial Public Class MainForm
         XMLSupport.UseBackupSecondFolderNameXML = uxUseBackupSecondFolderChkB.Checked
     End Sub
 
+    Private Sub uxBackupSecondFolderTB_Validated(sender As Object, e As EventArgs) Handles uxBackupSecondFolderTB.Validated
+        XMLSupport.BackupSecondFolderNameXML = uxBackupSecondFolderTB.Text
+    End Sub
+
     Private Sub uxUse2ndBackupAsFileCopyChkB_CheckedChanged(sender As Object, e As EventArgs) Handles uxUse2ndBackupAsFileCopyChkB.CheckedChanged
         XMLSupport.UseBackupSecondFolderAsCopyXML = uxUse2ndBackupAsFileCopyChkB.Checked
     End Sub

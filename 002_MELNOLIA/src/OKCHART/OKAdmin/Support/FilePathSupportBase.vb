@@ -57,7 +57,7 @@ Public Class FilePathSupportBase
     ''' drive letters (Mono on Linux), the folder named by %SystemDrive% takes the letter's place
     ''' ("/" when it is not set) and "\" becomes "/", so the paths are real folders there too.
     ''' </summary>
-    Private Function RootedPath(ByVal pathAfterDriveLetter As String) As String
+    Public Function RootedPath(ByVal pathAfterDriveLetter As String) As String
         If IO.Path.DirectorySeparatorChar = "\"c Then
             Return UtilitySupport.OSRootDriveLetter & pathAfterDriveLetter
         End If
