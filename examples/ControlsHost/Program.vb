@@ -24,7 +24,11 @@ Module Program
             {"SMSNewPatientEnvironmentForm", Sub() Call New SMSNewPatientEnvironmentForm With {.FullConnectionFactory = cf}.ShowDialog()},
             {"ShortCutZipCodeForm", Sub() Call New ShortCutZipCodeForm With {.FullConnectionFactory = cf}.ShowDialog()},
             {"UserMemoForm", Sub() Call New UserMemoForm With {.FullConnectionFactory = cf, .UserID = "admin"}.ShowDialog()},
-            {"VIPChangeForm", Sub() Call New VIPChangeForm With {.FullConnectionFactory = cf}.ShowDialog()},
+            {"VIPChangeForm (환자 1)", Sub()
+                                           Dim frm As New VIPChangeForm With {.FullConnectionFactory = cf}
+                                           frm.SetVIPChangeInfoCustomPK(New ArrayList From {1})
+                                           frm.ShowDialog()
+                                       End Sub},
             {"ZipCodeForm", Sub() Call New ZipCodeForm With {.FullConnectionFactory = cf}.ShowDialog()},
             {"SMTForm", Sub() Call New SMTForm().ShowDialog()},
             {"CapsLockControlComponent", Sub() ShowControl(CapsLockBox())},
