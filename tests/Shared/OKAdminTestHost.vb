@@ -24,7 +24,8 @@ Public Class OKAdminTestHost
             "<?xml version=""1.0"" encoding=""utf-8""?><Configuration><OKAdminSetting>" &
             Section("ServerName", server.ServerName) & Section("UseLoginSecure", "False") & Section("UseSaLogin", "True") &
             Section("DatabaseFolder", server.DataFolder & Path.DirectorySeparatorChar) & Section("BackupFolder", BackupFolder) &
-            Section("OKAdminUpdateServerName", updateSite) & Section("UseScheduleBackup", "False") &
+            Section("OKAdminUpdateServerName", updateSite) & Section("DBStructureUpdateServerName", "127.0.0.1,9") &
+            Section("UseScheduleBackup", "False") &
             "</OKAdminSetting></Configuration>")
     End Sub
 
