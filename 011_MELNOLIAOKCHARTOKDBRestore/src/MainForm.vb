@@ -168,6 +168,7 @@ Public Class MainForm
 				Catch ex As Exception
 					Me.UseWaitCursor = False
 					MessageBox.Show("압축해제를 실패했습니다. 이유: " & ex.Message, "압축해제", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+					Exit Sub
 				Finally
 					RemoveHandler zp.OnZipProgress, AddressOf OnUnZipProgress
 				End Try
