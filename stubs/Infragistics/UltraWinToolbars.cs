@@ -99,7 +99,10 @@ namespace Infragistics.Win.UltraWinToolbars
             item.Click += (sender, e) =>
             {
                 if (state != null) item.Checked = state.Checked = !state.Checked;
-                ToolClick?.Invoke(this, new ToolClickEventArgs(tool));
+                // Raised once the menu has closed, so a handler that waits (e.g. on a program it
+                // starts) does not keep the menu's pointer grab.
+                Action raise = () => ToolClick?.Invoke(this, new ToolClickEventArgs(tool));
+                if (DockWithinContainer != null && DockWithinContainer.IsHandleCreated) DockWithinContainer.BeginInvoke(raise); else raise();
             };
             return item;
         }
