@@ -85,6 +85,14 @@ Public Module Ui
         Return form
     End Function
 
+    ''' <summary>Puts a control on a shown form, as a host program does.</summary>
+    Public Function Hosted(Of T As Control)(ByVal control As T) As T
+        Dim host As New Form()
+        host.Controls.Add(control)
+        Shown(host)
+        Return control
+    End Function
+
     ''' <summary>Calls a handler of the form or control (a click on it) and returns the texts of the boxes it opened.</summary>
     Public Function Click(ByVal target As Object, ByVal handlerName As String, Optional ByVal answer As DialogResult = DialogResult.OK) As String
         Return Answering(Sub() target.GetType().GetMethod(handlerName, Flags).Invoke(target, {target, EventArgs.Empty}), answer)
