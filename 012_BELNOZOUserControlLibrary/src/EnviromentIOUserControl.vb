@@ -27,6 +27,8 @@ Public Class EnviromentIOUserControl
     ''' </summary>
     ''' <remarks></remarks>
     Private m_SMSEnvironmentFile As String = "SMSEnvironment.xml"
+    ' c:\ on Windows; where there are no drive letters, the folder named by %SystemDrive%.
+    Private m_RegFile As String = If(IO.Path.DirectorySeparatorChar = "\"c, "c:", Environment.GetEnvironmentVariable("SystemDrive")) & "\OKChart.reg"
 
 #Region "LoadInformation"
     ''' <summary>
@@ -44,8 +46,8 @@ Public Class EnviromentIOUserControl
     Private Sub btnReg설정저장_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReg설정저장.Click
         Try
             Dim htInfo As Hashtable = New Hashtable
-            Shell("regedit /e c:\OKChart.reg ""HKEY_CURRENT_USER\Software\VB and VBA Program Settings\Ok Chart""", AppWinStyle.Hide, True)
-            Dim fileIO As Byte() = File.ReadAllBytes("c:\OKChart.reg")
+            Shell("regedit /e " & m_RegFile & " ""HKEY_CURRENT_USER\Software\VB and VBA Program Settings\Ok Chart""", AppWinStyle.Hide, True)
+            Dim fileIO As Byte() = File.ReadAllBytes(m_RegFile)
 
             '파일 내용
 
@@ -55,7 +57,7 @@ Public Class EnviromentIOUserControl
             htInfo.Add("FilePass", Me.txt암호저장.Text)
             If Me.DAO.SaveEnvironmentIO(m_dsResult, htInfo) Then
                 OKChartMsgBox("저장을 완료했습니다.", MsgBoxStyle.Information, "OKChart", NoticeLevel.Level0)
-                File.Delete("c:\OKChart.reg")
+                File.Delete(m_RegFile)
             End If
 
             ugrdFileList.DisplayLayout.Bands(0).Columns("FileRegDte").SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.Descending
@@ -163,8 +165,8 @@ Public Class EnviromentIOUserControl
                 Select Case ugrdFileList.ActiveRow.Cells("FileName").Value
 
                     Case "환경설정"
-                        File.WriteAllBytes("c:\OKChart.reg", ugrdFileList.ActiveRow.Cells("FileIO").Value)
-                        Shell("regedit /i/s c:\OKChart.reg", AppWinStyle.Hide, True)
+                        File.WriteAllBytes(m_RegFile, ugrdFileList.ActiveRow.Cells("FileIO").Value)
+                        Shell("regedit /i/s " & m_RegFile, AppWinStyle.Hide, True)
                         OKChartMsgBox("읽기를 완료했습니다.", MsgBoxStyle.Information, "OKChart", NoticeLevel.Level0)
 
 
