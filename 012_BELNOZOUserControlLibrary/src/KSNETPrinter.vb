@@ -1,9 +1,11 @@
 ''' <summary>
-''' Helpers for printing on the KSNET terminal printer (plainest form; the device work is issue 20).
+''' Helpers for printing on the KSNET terminal printer (the card terminal's own printer).
 ''' </summary>
 Friend Module KSNETPrinter
-    ''' <summary>Readies the printer: its port is set up by the ActiveX control itself.</summary>
+    ''' <summary>Opens the printer on the card terminal's port and speed from the user settings.</summary>
     Friend Sub KSNETPrinter_Init(ByVal AxPrinter As AxKSNetPrinterLib.AxKSNetPrinter)
+        Dim SvcInfo As New OBROTRA.OKChart.Tool.UserSetting.VB6OKChartUserSetting
+        AxPrinter.OpenPort(SvcInfo.KSNETPortNum, SvcInfo.KSNETPortSpeed)
     End Sub
 
     ''' <summary>Prints a rule line.</summary>

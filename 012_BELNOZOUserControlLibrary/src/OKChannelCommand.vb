@@ -19,6 +19,7 @@ Public Class OKChannelCommand
             If M_Beacon.Length > 0 Then
                 ' Assigning the WithEvents field moves the btnD등록 handler onto the returned form.
                 m_OKChannel = OKChannelMirrorForm.GetInstance()
+                m_OKChannel.m_Major = M_Beacon
                 m_OKChannel.Show()
             Else
                 OKChartCustomMsgBox.OKChartMsgBox("Beacon Major 키값이 등록되지 않았습니다.<br/> 등록해 주십시오.", MsgBoxStyle.Information, "OKChart", OKChartCustomMsgBox.NoticeLevel.Normal)
@@ -29,6 +30,10 @@ Public Class OKChannelCommand
             Return False
         End Try
     End Function
+    ''' <summary>Hands a beacon message ("BRA{..}{name/}{number/}") to the alert window.</summary>
+    Public Sub ReceiveMessages(ByVal sMsg As String)
+        m_OKChannel.ReceiveMessages(sMsg)
+    End Sub
     Public Sub m_OKChannel_btnD등록(sender As Object, e As OKChannelEventArgs) Handles m_OKChannel.btnD등록
         RaiseEvent btnD등록(sender, e)
     End Sub

@@ -19,11 +19,12 @@ Partial Friend Class OKChannelMirrorForm
     ''' Raised by the "접수" button. A handler that sets Cancel keeps the alert open.
     ''' </summary>
     Event btnD등록(ByVal sender As Object, ByVal e As OKChannelEventArgs)
-    Private m_Major As String = ""
+    Friend m_Major As String = ""
 
     Public Sub New()
         MyBase.New()
         InitializeComponent()
+        InitializeDesktopAlert()
     End Sub
 
     Public Property p_CustomerPK As Integer

@@ -1,9 +1,10 @@
 ''' <summary>
-''' The receipt printer. Where the host keeps its name is not in the tree (device work, issue 20);
-''' until then there is none and the name is "".
+''' The receipt printer, chosen among OK차트's device settings
+''' (HKCU\Software\VB and VBA Program Settings\Ok Chart\Printer\ReceiptPrinter).
 ''' </summary>
 Friend Class ReceiptPrinter
+    ''' <summary>The receipt printer's name; "" when none is set (the print then goes to the default printer).</summary>
     Friend Shared Function GetReciptPrintDeviceName() As String
-        Return ""
+        Return GetSetting("Ok Chart", "Printer", "ReceiptPrinter", "")
     End Function
 End Class

@@ -5,6 +5,7 @@
 ''' </summary>
 Module Program
     Private cf As OBROTRA.DBConnection.DBConnectionFactory
+    Private WithEvents beacon As OKChannelCommand
 
     Sub Main(ByVal args As String())
         Application.EnableVisualStyles()
@@ -15,9 +16,15 @@ Module Program
             {"GenDrugAmountCommand: 용량 관리", Sub() Call New GenDrugAmountCommand With {.FullConnectionFactory = cf}.ShowGenDrugAmountManager()},
             {"GenDrugAmountCommand: 용량 선택", Sub() Call New GenDrugAmountCommand With {.FullConnectionFactory = cf}.SelectGenDrugAmount()},
             {"OKChannelCommand: 비콘 알림", Sub() Call New OKChannelCommand With {.FullConnectionFactory = cf}.DesktopAlertStart()},
+            {"OKChannelCommand: 비콘 알림 + 비콘 메시지 (010-1234-5678)", Sub()
+                                                                      If beacon Is Nothing Then beacon = New OKChannelCommand With {.FullConnectionFactory = cf} : beacon.DesktopAlertStart()
+                                                                      beacon.ReceiveMessages("BRA{12345/}{홍길동/}{010-1234-5678/}")
+                                                                  End Sub},
+            {"CATInterface: 카드 단말기 (면세 1000, 과세 11000)", Sub() MessageBox.Show("SendCATAmt: " & New CATInterface().SendCATAmt(1000, 11000))},
+            {"CATInterface: SMT 카드 단말기 (면세 1000, 과세 11000)", Sub() MessageBox.Show("SendSMTCATAmt: " & New CATInterface().SendSMTCATAmt(1000, 11000))},
             {"OtherPeopleAccountInfoCommand: 가족 소계 (환자 1)", Sub() Call New OtherPeopleAccountInfoCommand With {.FullConnectionFactory = cf}.OtherPeopleAccountInfoShowDialog(1)},
             {"ReservationPrintCommand: 예약증 출력", Sub() Call New ReservationPrintCommand With {.FullConnectionFactory = cf}.ReservationPrintShowDialog("홍길동", Format(Today, "yyyy-MM-dd"), "10:00")},
-            {"RoadNameAddressCommand: 주소 검색", Sub() Call New RoadNameAddressCommand With {.FullConnectionFactory = cf}.SearchAddress("세종대로")},
+            {"RoadNameAddressCommand: 주소 검색", Sub() SearchAddress()},
             {"EnviromentIOForm", Sub() Call New EnviromentIOForm With {.FullConnectionFactory = cf}.ShowDialog()},
             {"GrpMsgEnvironmentForm", Sub() Call New GrpMsgEnvironmentForm With {.FullConnectionFactory = cf}.ShowDialog()},
             {"SMSDeliveryEnvironmentForm", Sub() Call New SMSDeliveryEnvironmentForm With {.FullConnectionFactory = cf}.ShowDialog()},
@@ -33,18 +40,22 @@ Module Program
             {"SMTForm", Sub() Call New SMTForm().ShowDialog()},
             {"CapsLockControlComponent", Sub() ShowControl(CapsLockBox())},
             {"CustomerImageSignUserControl", Sub() ShowControl(New CustomerImageSignUserControl())},
+            {"CustomerImageSignUserControl (KSNET 패드, COM1)", Sub() ShowControl(New CustomerImageSignUserControl With {.UseKSNET = True, .KSNETCOMPort = 1, .KSNETBaudRate = 9600, .SignDataRow = SignRow(), .SignColumnName = "Sign"})},
+            {"CustomerImageSignUserControl (SPECOM 패드, COM1)", Sub() ShowControl(New CustomerImageSignUserControl With {.UseKSNET = True, .KSNETCOMPort = 1, .KSNETBaudRate = 9600, .SignPadModel = "SPECOM", .SignDataRow = SignRow(), .SignColumnName = "Sign"})},
             {"DictionaryComboBoxUserControl", Sub() ShowControl(LoadedDictionaryCombo())},
             {"DictionaryListBoxComponent", Sub() ShowControl(LoadedDictionaryList())},
             {"DictionaryMasterUserControl", Sub() ShowControl(LoadedDictionaryMaster())},
             {"EnviromentIOUserControl", Sub() ShowControl(Loaded(New EnviromentIOUserControl With {.FullConnectionFactory = cf}, Sub(c) c.LoadInformation()))},
             {"GrpMsgUserControl", Sub() ShowControl(Loaded(New GrpMsgUserControl With {.FullConnectionFactory = cf}, Sub(c) c.LoadInformation()))},
             {"ImageSignUserControl", Sub() ShowControl(New ImageSignUserControl With {.FullConnectionFactory = cf})},
+            {"ImageSignUserControl (환자 1, KSNET 패드)", Sub() ShowControl(PatientConsent("KSNET"))},
+            {"ImageSignUserControl (환자 1, SPECOM 패드)", Sub() ShowControl(PatientConsent("SPECOM"))},
             {"InfraGridColumsButtonUserControl", Sub() ShowControl(ColumnsButtonWithGrid())},
             {"MPatientSearchUserControl", Sub() ShowControl(Loaded(New MPatientSearchUserControl With {.FullConnectionFactory = cf}, Sub(c) c.SearchCustomer("")))},
             {"NoticeBoardUserControl", Sub() ShowControl(Loaded(New NoticeBoardUserControl With {.FullConnectionFactory = cf}, Sub(c) c.LoadInformation()))},
             {"ReservationTxtBoxComponent", Sub() ShowControl(Loaded(New ReservationTxtBoxComponent With {.FullConnectionFactory = cf}, Sub(c) c.SetCustomerPK(1)))},
-            {"RoadNameAddressUserControl", Sub() ShowControl(New RoadNameAddressUserControl With {.FullConnectionFactory = cf})},
-            {"RoadNameAddress2UserControl", Sub() ShowControl(New RoadNameAddress2UserControl())},
+            {"RoadNameAddressUserControl", Sub() ShowControl(Loaded(New RoadNameAddressUserControl With {.FullConnectionFactory = cf}, Sub(c) AddHandler c.btnDSelect, AddressOf ShowSelection))},
+            {"RoadNameAddress2UserControl", Sub() ShowControl(Loaded(New RoadNameAddress2UserControl(), Sub(c) AddHandler c.btnDSelect, AddressOf ShowSelection))},
             {"ZipCodeUserControl", Sub() ShowControl(New ZipCodeUserControl With {.FullConnectionFactory = cf})}}
 
         Dim list As New ListBox With {.Dock = DockStyle.Fill, .IntegralHeight = False}
@@ -106,6 +117,36 @@ Module Program
         panel.Controls.Add(New InfraGridColumsButtonUserControl With {.Dock = DockStyle.Top, .TargetGrid = grid, .TargetGridColumnsName = New ArrayList From {"이름", "전화"}})
         Return panel
     End Function
+
+    ''' <summary>A row with a Sign column for the signature box to save into.</summary>
+    Private Function SignRow() As DataRow
+        Dim table As New DataTable()
+        table.Columns.Add("Sign", GetType(Byte()))
+        Return table.Rows.Add()
+    End Function
+
+    ''' <summary>The consent of patient 1, loaded if saved before, with the pad on COM1.</summary>
+    Private Function PatientConsent(ByVal model As String) As Control
+        Dim consent As New ImageSignUserControl With {.FullConnectionFactory = cf, .CustomPK = 1, .RequesterName = "홍길동", .RegDate = Format(Today, "yyyy-MM-dd"),
+                                                      .UseKSNET = True, .KSNETCOMPort = 1, .KSNETBaudRate = 9600, .SignPadModel = model}
+        AddHandler consent.Load, Sub() consent.GetPersonInfoAgreementData(1)
+        Return consent
+    End Function
+
+    Private Sub beacon_btnD등록(ByVal sender As Object, ByVal e As OKChannelEventArgs) Handles beacon.btnD등록
+        MessageBox.Show("접수: 환자 " & e.CustomerPK & " " & e.Name)
+    End Sub
+
+    ''' <summary>SearchAddress with a typed keyword; shows what it returns.</summary>
+    Private Sub SearchAddress()
+        Dim command As New RoadNameAddressCommand With {.FullConnectionFactory = cf}
+        Dim found = command.SearchAddress(InputBox("검색어", "주소 검색", "세종대로"))
+        MessageBox.Show(found & ": " & command.ZipCode & " | " & command.Address & " | " & command.AddressType.ToString(), "SearchAddress")
+    End Sub
+
+    Private Sub ShowSelection(ByVal sender As Object, ByVal e As ZipCodeEventArgs)
+        MessageBox.Show(e.ZipCode & " | " & e.RoadNameAddress & " | " & e.Address, "btnDSelect")
+    End Sub
 
     Private Sub ShowControl(ByVal control As Control)
         Using frm As New Form With {.Text = control.GetType().Name, .Size = New Size(800, 600)}
