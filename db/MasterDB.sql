@@ -100,6 +100,9 @@ CREATE TABLE [dbo].[GrpMsgCMst] (
   CONSTRAINT [PK_GrpMsgCMst] PRIMARY KEY ([PK])
 );
 
+-- Saved SMS phrases, with an optional MMS image: 016 SMSFavoriteForm (the phrase picker of 012's SMS settings).
+CREATE TABLE [dbo].[SMSFavorite] ([PK] int IDENTITY(1,1) NOT NULL, [Seq] int NULL, [Title] nvarchar(50) NULL, [Message] nvarchar(2000) NULL, [FileName] nvarchar(260) NULL, [FileData] varbinary(max) NULL, CONSTRAINT [PK_SMSFavorite] PRIMARY KEY ([PK]));
+
 -- Privacy-consent signatures: 012 ImageSignDAO (updatable). Images are PNG bytes.
 CREATE TABLE [dbo].[PersonInfoAgreement] (
   [PK] int IDENTITY(1,1) NOT NULL,
