@@ -141,8 +141,10 @@ static class Server
                 if (req[0] == 0x04 && !Encoding.ASCII.GetString(req, 1, req.Length - 1).TrimEnd('\0')
                         .Equals("OKCHART", StringComparison.OrdinalIgnoreCase)) continue;
                 if (req[0] < 0x02 || req[0] > 0x04) continue;
+                // ServerName is the name that reaches this loopback-only server: Mono resolves the
+                // machine's own name to its other interfaces' addresses, never to 127.0.0.1.
                 var text = Encoding.ASCII.GetBytes(
-                    $"ServerName;{Environment.MachineName};InstanceName;OKCHART;IsClustered;No;Version;10.50.1600.1;tcp;{Port};;");
+                    $"ServerName;localhost;InstanceName;OKCHART;IsClustered;No;Version;10.50.1600.1;tcp;{Port};;");
                 var resp = new byte[3 + text.Length];
                 resp[0] = 0x05; resp[1] = (byte)text.Length; resp[2] = (byte)(text.Length >> 8);
                 text.CopyTo(resp, 3);
