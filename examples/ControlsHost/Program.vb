@@ -47,6 +47,7 @@ Module Program
             {"DictionaryMasterUserControl", Sub() ShowControl(LoadedDictionaryMaster())},
             {"EnviromentIOUserControl", Sub() ShowControl(Loaded(New EnviromentIOUserControl With {.FullConnectionFactory = cf}, Sub(c) c.LoadInformation()))},
             {"GrpMsgUserControl", Sub() ShowControl(Loaded(New GrpMsgUserControl With {.FullConnectionFactory = cf}, Sub(c) c.LoadInformation()))},
+            {"GrpMsgUserControl (환자 번호 입력)", Sub() ShowControl(PatientGroupMessage(CInt(InputBox("환자 번호", "묶음문자", "1"))))},
             {"ImageSignUserControl", Sub() ShowControl(New ImageSignUserControl With {.FullConnectionFactory = cf})},
             {"ImageSignUserControl (환자 1, KSNET 패드)", Sub() ShowControl(PatientConsent("KSNET"))},
             {"ImageSignUserControl (환자 1, SPECOM 패드)", Sub() ShowControl(PatientConsent("SPECOM"))},
@@ -143,6 +144,14 @@ Module Program
         Dim found = command.SearchAddress(InputBox("검색어", "주소 검색", "세종대로"))
         MessageBox.Show(found & ": " & command.ZipCode & " | " & command.Address & " | " & command.AddressType.ToString(), "SearchAddress")
     End Sub
+
+    ''' <summary>The 묶음문자 button loaded for the patient with that number.</summary>
+    Private Function PatientGroupMessage(ByVal customerPK As Integer) As Control
+        Dim button As New GrpMsgUserControl With {.FullConnectionFactory = cf}
+        button.LoadInformation()
+        button.SetGroupMessage(customerPK)
+        Return button
+    End Function
 
     Private Sub ShowSelection(ByVal sender As Object, ByVal e As ZipCodeEventArgs)
         MessageBox.Show(e.ZipCode & " | " & e.RoadNameAddress & " | " & e.Address, "btnDSelect")
