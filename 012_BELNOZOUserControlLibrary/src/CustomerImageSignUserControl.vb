@@ -245,9 +245,9 @@ Public Class CustomerImageSignUserControl
     Public Sub SaveData()
         m_imgStream = New IO.MemoryStream
         PictureBox.Image.Save(m_imgStream, System.Drawing.Imaging.ImageFormat.Png)
-        ' A PNG of exactly 897 bytes is treated as no signature: it is reported and nothing is
-        ' written to the row.
-        If m_imgStream.ToArray.Length = 897 Then
+        ' A PNG as long as an empty canvas's is treated as no signature: it is reported and nothing
+        ' is written to the row.
+        If m_imgStream.ToArray.Length = EmptySignLength(PictureBox.Image) Then
             OKChartCustomMsgBox.OKChartMsgBox("서명 이미지가 없습니다. 확인해 주십시오.", MsgBoxStyle.Information, "OKChart", OKChartCustomMsgBox.NoticeLevel.Normal)
         Else
             Try

@@ -351,9 +351,9 @@ Public Class ImageSignUserControl
 
             Dim param As New Hashtable
 
-            ' An encoded length of exactly 897 bytes is treated as no signature, as the message
+            ' An encoded length equal to an empty canvas's is treated as no signature, as the message
             ' says. Any stroke or loaded image that changes the encoding lets the save go on.
-            If m_imgStream.ToArray.Length = 897 Then
+            If m_imgStream.ToArray.Length = EmptySignLength(PictureBox.Image) Then
 
                 OKChartCustomMsgBox.OKChartMsgBox("사인 이미지가 없습니다. 확인해 주십시오.", MsgBoxStyle.Information, "OKChart", OKChartCustomMsgBox.NoticeLevel.Information)
                 Exit Sub
