@@ -179,14 +179,16 @@ Public Class GrpMsgEnvironmentForm
         Try
             ' False deletes without the grid's confirmation prompt. Any exception here, such as
             ' having no active row, ends the handler silently.
+            Dim GrpPK As Integer = m_GrpPK
             ugrd묶음문자.ActiveRow.Delete(False)
             For Each dr As UltraGridRow In ugrd묶음문자.Rows
                 dr.Cells("Seq").Value = dr.Index
             Next
             ugrd묶음문자.UpdateData()
             m_DAO.SaveGrpMsgMst(m_dsGrpMsgMst, Me.BindingContext)
-            ' Removes the messages that belong to the group whose PK is in m_GrpPK.
-            m_DAO.DeleteGrpMsgChild(m_GrpPK)
+            ' Removes the deleted group's messages: m_GrpPK already belongs to the row activated
+            ' in its place.
+            m_DAO.DeleteGrpMsgChild(GrpPK)
             m_GrpPK = 0
         Catch ex As Exception
 

@@ -21,6 +21,8 @@ Namespace DBUpdateHelper
         ''' <summary>진행 중인 편집을 DataTable에 넣는다. 넣지 못하면 (값 오류 등) Failed.</summary>
         Public Function EndEditBindingContext(ByVal actionDescription As String) As BindingEndEditResult
             Try
+                ' .NET's EndCurrentEdit first writes every bound control's value into the row; Mono's doesn't.
+                If BindingManagerBase IsNot Nothing Then BindingManagerBase.Bindings.Cast(Of Binding)().ToList().ForEach(Sub(b) b.WriteValue())
                 If BindingManagerBase IsNot Nothing Then BindingManagerBase.EndCurrentEdit()
                 Return BindingEndEditResult.Success
             Catch ex As Exception
