@@ -139,8 +139,9 @@ Friend Class OtherPeopleAccountInfoForm
         Try
             Me.Cursor = Cursors.WaitCursor
             ' Writes to the root of the system drive. For example, "C:\Windows\system32" gives
-            ' "C:\". The same file name is used for every export.
-            Dim Path As String = System.Environment.GetFolderPath(Environment.SpecialFolder.System).Substring(0, 3) & "\가족소계집계.xls"
+            ' "C:\"; where there are no drive letters, the folder named by %SystemDrive%. The same
+            ' file name is used for every export.
+            Dim Path As String = If(IO.Path.DirectorySeparatorChar = "\"c, System.Environment.GetFolderPath(Environment.SpecialFolder.System).Substring(0, 3), Environment.GetEnvironmentVariable("SystemDrive")) & "\가족소계집계.xls"
 
             Dim workbook As Infragistics.Documents.Excel.Workbook = New Infragistics.Documents.Excel.Workbook()
             Dim ws As Infragistics.Documents.Excel.Worksheet = workbook.Worksheets.Add("가족")

@@ -146,7 +146,6 @@ Public Class ShortCutZipCodeForm
                     If row("CallSign") = txt단축주소이름.Text Then
                         row("ZIPCODE") = txt우편번호.Text
                         row("address") = txt주소.Text
-                        dt.AcceptChanges()
                     End If
                 Next
             End If

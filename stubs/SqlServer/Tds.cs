@@ -21,7 +21,8 @@ class ResultSet
 class TdsWriter
 {
     readonly MemoryStream ms = new();
-    public static readonly byte[] Collation = { 0x09, 0x04, 0xD0, 0x00, 0x34 }; // Latin1_General CI_AS
+    public static readonly byte[] Collation = { 0x12, 0x04, 0xD0, 0x00, 0x00 }; // Korean_Wansung_CI_AS, as SERVERPROPERTY says
+    public static readonly Encoding Ansi = CodePagesEncodingProvider.Instance.GetEncoding(949); // its code page, for varchar
     public void B(byte v) => ms.WriteByte(v);
     public void U16(int v) { B((byte)v); B((byte)(v >> 8)); }
     public void I32(int v) { U16(v & 0xFFFF); U16((v >> 16) & 0xFFFF); }
@@ -246,13 +247,13 @@ class TdsReader
                         raw = buf.ToArray();
                     }
                     else { int n = U16(); if (n == 0xFFFF) return DBNull.Value; raw = Take(n); }
-                    return !chars ? raw : t == 0xE7 || t == 0xEF ? Encoding.Unicode.GetString(raw) : Encoding.Latin1.GetString(raw);
+                    return !chars ? raw : t == 0xE7 || t == 0xEF ? Encoding.Unicode.GetString(raw) : TdsWriter.Ansi.GetString(raw);
                 }
             case 0x22: case 0x23: case 0x63:
                 {
                     I32(); if (t != 0x22) Pos += 5;
                     int n = I32(); if (n == -1) return DBNull.Value; var raw = Take(n);
-                    return t == 0x22 ? raw : t == 0x63 ? Encoding.Unicode.GetString(raw) : Encoding.Latin1.GetString(raw);
+                    return t == 0x22 ? raw : t == 0x63 ? Encoding.Unicode.GetString(raw) : TdsWriter.Ansi.GetString(raw);
                 }
             default: throw new NotSupportedException($"TDS type 0x{t:X2} is not supported by the stand-in");
         }

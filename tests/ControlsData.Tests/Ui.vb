@@ -94,8 +94,8 @@ Public Module Ui
     End Function
 
     ''' <summary>Calls a handler of the form or control (a click on it) and returns the texts of the boxes it opened.</summary>
-    Public Function Click(ByVal target As Object, ByVal handlerName As String, Optional ByVal answer As DialogResult = DialogResult.OK) As String
-        Return Answering(Sub() target.GetType().GetMethod(handlerName, Flags).Invoke(target, {target, EventArgs.Empty}), answer)
+    Public Function Click(ByVal target As Object, ByVal handlerName As String, Optional ByVal answer As DialogResult = DialogResult.OK, Optional ByVal drive As Action(Of Form) = Nothing) As String
+        Return Answering(Sub() target.GetType().GetMethod(handlerName, Flags).Invoke(target, {target, EventArgs.Empty}), answer, drive)
     End Function
 
     ''' <summary>Types text into a bound box and leaves it, which writes the text to the bound row.</summary>
