@@ -44,7 +44,6 @@ Partial Class VIPChangeForm
         'btn변경
         '
         Me.btn변경.ButtonStyle = Infragistics.Win.UIElementButtonStyle.WindowsVistaButton
-        Me.btn변경.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btn변경.Location = New System.Drawing.Point(84, 111)
         Me.btn변경.Name = "btn변경"
         Me.btn변경.Size = New System.Drawing.Size(90, 25)

@@ -90,6 +90,7 @@ Public Class VIPChangeForm
                         OKChartMsgBox("변경을 완료했습니다.", MsgBoxStyle.Information, "OKCHART")
                     End If
 
+                    Me.DialogResult = DialogResult.OK
                     Me.Close()
                 End If
             End If

@@ -52,7 +52,7 @@ Module Program
             {"ImageSignUserControl (환자 1, KSNET 패드)", Sub() ShowControl(PatientConsent("KSNET"))},
             {"ImageSignUserControl (환자 1, SPECOM 패드)", Sub() ShowControl(PatientConsent("SPECOM"))},
             {"InfraGridColumsButtonUserControl", Sub() ShowControl(ColumnsButtonWithGrid())},
-            {"MPatientSearchUserControl", Sub() ShowControl(Loaded(New MPatientSearchUserControl With {.FullConnectionFactory = cf}, Sub(c) c.SearchCustomer("")))},
+            {"MPatientSearchUserControl", Sub() ShowControl(PatientSearch())},
             {"NoticeBoardUserControl", Sub() ShowControl(Loaded(New NoticeBoardUserControl With {.FullConnectionFactory = cf}, Sub(c) c.LoadInformation()))},
             {"ReservationTxtBoxComponent", Sub() ShowControl(Loaded(New ReservationTxtBoxComponent With {.FullConnectionFactory = cf}, Sub(c) c.SetCustomerPK(1)))},
             {"RoadNameAddressUserControl", Sub() ShowControl(Loaded(New RoadNameAddressUserControl With {.FullConnectionFactory = cf}, Sub(c) AddHandler c.btnDSelect, AddressOf ShowSelection))},
@@ -97,6 +97,14 @@ Module Program
         Dim master As New DictionaryMasterUserControl With {.FullConnectionFactory = cf}
         master.LoadInformation("예제")
         Return master
+    End Function
+
+    ''' <summary>The patient search for "길"; a double-clicked patient is shown in a message.</summary>
+    Private Function PatientSearch() As Control
+        Dim search As New MPatientSearchUserControl With {.FullConnectionFactory = cf}
+        AddHandler search.btnDSelect, Sub(sender, e) MessageBox.Show(e.p_Name & " (" & e.p_SN & ")", "btnDSelect")
+        search.SearchCustomer("길")
+        Return search
     End Function
 
     ''' <summary>A password box with the Caps Lock hint on it.</summary>

@@ -36,7 +36,13 @@ Public Class PatientInfoTests
         Assert.Equal({"골드", "실버"}, CType(grade, Infragistics.Win.UltraWinEditors.UltraComboEditor).Items.Cast(Of Object)().Select(Function(i) i.ToString()))
 
         grade.Text = "다이아"
-        Assert.Contains("변경하시겠습니까", Click(form, "btn변경_Click", DialogResult.Yes))
+        Dim change = Field(Of Button)(form, "btn변경")
+        Assert.Contains("변경하시겠습니까", Answering(AddressOf change.PerformClick, DialogResult.No))
+        Assert.Equal(DialogResult.None, form.DialogResult)
+        Assert.Equal("실버,,골드", String.Join(",", Rows(_standIn, "MasterDB", "SELECT VIP FROM CUSTOMER ORDER BY Customer_PK").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))
+
+        Assert.Contains("변경하시겠습니까", Answering(AddressOf change.PerformClick, DialogResult.Yes))
+        Assert.Equal(DialogResult.OK, form.DialogResult)
         Assert.Equal("실버,다이아,다이아", String.Join(",", Rows(_standIn, "MasterDB", "SELECT VIP FROM CUSTOMER ORDER BY Customer_PK").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))
     End Sub
 
