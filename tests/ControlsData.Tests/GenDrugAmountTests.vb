@@ -71,12 +71,14 @@ Public Class GenDrugAmountTests
         Assert.Contains("앞글자가 숫자", EditCell(grid, 2, "KeySign", "9c"))
         Assert.Contains("동일한 '단축코드'", EditCell(grid, 2, "KeySign", "A1"))
         Assert.Equal("", EditCell(grid, 2, "KeySign", "c1"))
+        Assert.Contains("숫자만", EditCell(grid, 2, "ChupSu", "x"))
+        EditCell(grid, 2, "ChupSu", "2")
         EditCell(grid, 2, "DAYTU", "3")
         EditCell(grid, 2, "TxCount", "7")
         Assert.Equal(21.0F, CSng(grid.Rows(2).Cells("PakSu").Value))
 
         Assert.Contains("항목을 저장했습니다", Click(manager, "btn저장_Click"))
-        Assert.Equal("a1/1.5/3/10/30/0,b1/2/2/15/30/1,c1/0/3/7/21/3", Presets())
+        Assert.Equal("a1/1.5/3/10/30/0,b1/2/2/15/30/1,c1/2/3/7/21/3", Presets())
         form.Close()
     End Sub
 End Class
