@@ -15,6 +15,10 @@ Public Class OKAdminTestHost
     Public ReadOnly Property Messages As New List(Of String)
     ''' <summary>The answer given to a dialog, from its text; OK unless a test says otherwise.</summary>
     Public Property Answer As Func(Of String, DialogResult) = Function(text) DialogResult.OK
+    ''' <summary>Runs on each dialog before it is answered, so a test can fill it in or click its buttons;
+    ''' a dialog that the action closes is not answered.</summary>
+    Public Property Act As Action(Of Form) = Sub(box)
+                                             End Sub
 
     Public Sub New(ByVal server As SqlServerStandIn, Optional ByVal updateSite As String = "http://127.0.0.1:9/")
         Environment.SetEnvironmentVariable("SystemDrive", Root)
@@ -36,12 +40,17 @@ Public Class OKAdminTestHost
     ''' <summary>Runs action; every form other than the ones open before is answered and closed.</summary>
     Public Sub Answering(ByVal action As Action)
         Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim acted As New HashSet(Of Form)
         Using answerer As New Timer() With {.Interval = 150}
             AddHandler answerer.Tick, Sub()
-                                          For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) Not before.Contains(f) AndAlso f.Modal).ToList()
+                                          For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) Not before.Contains(f) AndAlso f.Modal AndAlso acted.Add(f)).ToList()
                                               Dim text = DialogText(box)
                                               Messages.Add(text)
-                                              box.DialogResult = Answer(text)
+                                              ' Run from the dialog's own loop, not in this tick: a dialog that Act opens gets ticks too.
+                                              box.BeginInvoke(Sub()
+                                                                  Act.Invoke(box)
+                                                                  If box.Visible Then box.DialogResult = Answer(text)
+                                                              End Sub)
                                           Next
                                       End Sub
             answerer.Start()

@@ -30,6 +30,11 @@ Public Class SqlServerStandIn
     End Function
 
     Public Sub New()
+        Me.New(False)
+    End Sub
+
+    ''' <summary>browser: the stand-in also answers the SQL Browser on UDP 127.0.0.1:1434 (when that port is free)</summary>
+    Protected Sub New(ByVal browser As Boolean)
         Dim folder = AppDomain.CurrentDomain.BaseDirectory
         Do Until File.Exists(Path.Combine(folder, "OKChart.slnx"))
             folder = Path.GetDirectoryName(folder.TrimEnd(Path.DirectorySeparatorChar))
@@ -47,7 +52,7 @@ Public Class SqlServerStandIn
         probe.Start()
         Port = CType(probe.LocalEndpoint, IPEndPoint).Port
         probe.Stop()
-        _server = Start(String.Format("--port {0} --data ""{1}"" --no-browser", Port, DataFolder))
+        _server = Start(String.Format("--port {0} --data ""{1}""{2}", Port, DataFolder, If(browser, "", " --no-browser")))
         _server.BeginOutputReadLine()
         _server.BeginErrorReadLine()
 
