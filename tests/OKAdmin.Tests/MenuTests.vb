@@ -30,6 +30,8 @@ Public Class MenuTests
             host.Answer = Function(text) If(text.Contains("종료하시겠습니까"), DialogResult.Yes, DialogResult.OK)
             ClickTool(host, form, "종료")
             Assert.False(form.Visible)
+            ' Closing runs Application.Exit, whose quit message would end the next test's first dialog: one takes it here.
+            host.Answering(Sub() MessageBox.Show("quit"))
         End Using
     End Sub
 
