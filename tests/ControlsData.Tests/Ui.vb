@@ -50,7 +50,7 @@ Public Module Ui
                                                   Continue For
                                               End If
                                               If box Is driven Then Continue For
-                                              texts.Add(String.Join(" ", AllControls(box).Where(Function(c) TypeOf c Is Label).Select(Function(c) c.Text)))
+                                              texts.Add(String.Join(" ", ModalAnswerer.AllControls(box).Where(Function(c) TypeOf c Is Label).Select(Function(c) c.Text)))
                                               box.DialogResult = answer
                                           Next
                                       End Sub
@@ -58,15 +58,6 @@ Public Module Ui
             action()
         End Using
         Return String.Join(" | ", texts)
-    End Function
-
-    Private Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        For Each c As Control In parent.Controls
-            Yield c
-            For Each child In AllControls(c)
-                Yield child
-            Next
-        Next
     End Function
 
     ''' <summary>A new instance of one of the library's Friend classes, shown if it is a control.</summary>

@@ -43,7 +43,7 @@ Public Class DeviceTests
                                           For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) Not before.Contains(f) AndAlso f.Modal).ToList()
                                               before.Add(box)
                                               If drive IsNot Nothing Then drive(box) : drive = Nothing : Continue For
-                                              texts.Add(String.Join(" ", Controls(box).OfType(Of Label)().Select(Function(c) c.Text)))
+                                              texts.Add(String.Join(" ", ModalAnswerer.AllControls(box).OfType(Of Label)().Select(Function(c) c.Text)))
                                               box.DialogResult = DialogResult.Yes
                                           Next
                                       End Sub
@@ -51,15 +51,6 @@ Public Class DeviceTests
             action()
         End Using
         Return String.Join(" | ", texts)
-    End Function
-
-    Private Shared Iterator Function Controls(ByVal parent As Control) As IEnumerable(Of Control)
-        For Each c As Control In parent.Controls
-            Yield c
-            For Each child In Controls(c)
-                Yield child
-            Next
-        Next
     End Function
 
     Private Shared Function Named(ByVal parent As Control, ByVal name As String) As Control
@@ -126,11 +117,11 @@ Public Class DeviceTests
         Assert.True(beacon.DesktopAlertStart())
         beacon.ReceiveMessages("BRA{777/}{박/}{010-4321-8765/}")
         Dim alert = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Text = "비콘으로부터 다음 정보를 전송 받았습니다.")
-        Assert.Contains("박비콘", String.Join(" ", Controls(alert).OfType(Of Label)().Select(Function(l) l.Text)))
-        Assert.Contains("(예약)", String.Join(" ", Controls(alert).OfType(Of Label)().Select(Function(l) l.Text)))
+        Assert.Contains("박비콘", String.Join(" ", ModalAnswerer.AllControls(alert).OfType(Of Label)().Select(Function(l) l.Text)))
+        Assert.Contains("(예약)", String.Join(" ", ModalAnswerer.AllControls(alert).OfType(Of Label)().Select(Function(l) l.Text)))
 
         ' The buttons stand right to left: 닫기, 내역, 접수.
-        DirectCast(Controls(alert).OfType(Of FlowLayoutPanel)().Single().Controls(2), Button).PerformClick()
+        DirectCast(ModalAnswerer.AllControls(alert).OfType(Of FlowLayoutPanel)().Single().Controls(2), Button).PerformClick()
         Assert.Equal(pk, registered.CustomerPK)
         Assert.Equal("박비콘", registered.Name)
     End Sub

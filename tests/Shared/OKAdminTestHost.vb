@@ -62,17 +62,8 @@ Public Class OKAdminTestHost
         Dim parts As New List(Of String) From {box.Text}
         Dim field = box.GetType().GetField("msgbox_text", Flags)
         If field IsNot Nothing Then parts.Add(CStr(field.GetValue(box)))
-        parts.AddRange(AllControls(box).Where(Function(c) TypeOf c IsNot ButtonBase).Select(Function(c) c.Text))
+        parts.AddRange(ModalAnswerer.AllControls(box).Where(Function(c) TypeOf c IsNot ButtonBase).Select(Function(c) c.Text))
         Return String.Join(" | ", parts.Where(Function(p) Not String.IsNullOrEmpty(p)))
-    End Function
-
-    Private Shared Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        For Each c As Control In parent.Controls
-            Yield c
-            For Each child In AllControls(c)
-                Yield child
-            Next
-        Next
     End Function
 
     ''' <summary>Shows the form (its Load runs) and answers what it asks on the way.</summary>
