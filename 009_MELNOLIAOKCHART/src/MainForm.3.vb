@@ -191,12 +191,12 @@ Partial Public Class MainForm
         Get
 
             Dim dbName As String = "UpgradeScriptDB"
-            Dim updateDB As Database = srv.Databases.Item(dbName)
 
 
-            ' If UpgradeScriptDB does not exist, updateDB is Nothing and the call below throws.
-            ' The Catch turns that into Nothing, the same as "not received".
+            ' If the update server could not be reached (srv is Nothing) or UpgradeScriptDB does
+            ' not exist, a call below throws. The Catch turns that into Nothing, the same as "not received".
             Try
+                Dim updateDB As Database = srv.Databases.Item(dbName)
 
                 ' Only the row with the highest versionPK is read, which is taken as the latest
                 ' received version.

@@ -138,6 +138,19 @@ Public Class UpdateTests
     End Sub
 
     <Fact>
+    Public Sub StructureUpdateButtonWithAnUnreachableUpdateServerShowsItsMessageAndKeepsRunning()
+        Using main As New SqlServerStandIn(), site As New Site()
+            Dim h = Host(main, site, "127.0.0.1,9")
+            Using form = h.Open(Function() New MELNOLIA.OKCHART.MainForm())
+                h.Handle(form, "uxDatabaseUpgrade_Click")
+                Assert.Contains("업데이트서버로부터 DB구조 버전을 가져올 수 없습니다", h.Messages.Last())
+                Assert.Equal({"업데이트서버로부터 DB구조 버전을 가져올 수 없습니다."}, OKAdminTestHost.Field(Of ListBox)(form, "uxUpdateLB").Items.Cast(Of String)())
+                Assert.True(form.Visible)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SelfUpdateAsksForANewerVersionAndAnUnreadableVersionEndsInTheFailureMessage()
         Using main As New SqlServerStandIn(), site As New Site()
             site.Write("OKNetAdminVersion.txt", "1.00.01")
