@@ -13,8 +13,14 @@ Module Program
 
         Dim entries As New Dictionary(Of String, Action) From {
             {"BlackNewCustomerCommand: 신환 경고 명단", Sub() Call New BlackNewCustomerCommand With {.FullConnectionFactory = cf}.BlackNewCustomerShowDialog()},
+            {"BlackNewCustomerCommand: 경고 명단 확인 (FindBlackNewCustomer)", Sub() FindBlackNewCustomer()},
             {"GenDrugAmountCommand: 용량 관리", Sub() Call New GenDrugAmountCommand With {.FullConnectionFactory = cf}.ShowGenDrugAmountManager()},
-            {"GenDrugAmountCommand: 용량 선택", Sub() Call New GenDrugAmountCommand With {.FullConnectionFactory = cf}.SelectGenDrugAmount()},
+            {"GenDrugAmountCommand: 용량 선택", Sub() ShowDrugAmount("SelectGenDrugAmount", Function(c) c.SelectGenDrugAmount())},
+            {"GenDrugAmountCommand: 단축코드로 용량 (GetKeySignGenDrugAmount)", Sub() ShowDrugAmount("GetKeySignGenDrugAmount", Function(c) c.GetKeySignGenDrugAmount(InputBox("단축코드", "GetKeySignGenDrugAmount")))},
+            {"GenDrugAmountCommand: 첫 용량 (GetFirstGenDrugAmount)", Sub() ShowDrugAmount("GetFirstGenDrugAmount", Function(c) c.GetFirstGenDrugAmount())},
+            {"GenDrugAmountCommand: 용량 추가 (AppendGenDrugAmount)", Sub() ShowDrugAmount("AppendGenDrugAmount", AddressOf AppendDrugAmount)},
+            {"DictionaryDBControl: 항목 추가 (InsertValues)", Sub() EditDictionary(Function(d, group) d.InsertValues(group, InputBox("항목", "InsertValues")))},
+            {"DictionaryDBControl: 빈 그룹 채우기 (InsertValues4EmptyGroup)", Sub() EditDictionary(Function(d, group) d.InsertValues4EmptyGroup(group, InputBox("항목 (쉼표로 구분)", "InsertValues4EmptyGroup", "가,나,다").Split(","c)))},
             {"OKChannelCommand: 비콘 알림", Sub() Call New OKChannelCommand With {.FullConnectionFactory = cf}.DesktopAlertStart()},
             {"OKChannelCommand: 비콘 알림 + 비콘 메시지 (010-1234-5678)", Sub()
                                                                       If beacon Is Nothing Then beacon = New OKChannelCommand With {.FullConnectionFactory = cf} : beacon.DesktopAlertStart()
@@ -30,6 +36,7 @@ Module Program
             {"SMSDeliveryEnvironmentForm", Sub() Call New SMSDeliveryEnvironmentForm With {.FullConnectionFactory = cf}.ShowDialog()},
             {"SMSNewPatientEnvironmentForm", Sub() Call New SMSNewPatientEnvironmentForm With {.FullConnectionFactory = cf}.ShowDialog()},
             {"ShortCutZipCodeForm", Sub() Call New ShortCutZipCodeForm With {.FullConnectionFactory = cf}.ShowDialog()},
+            {"ShortCutZipCodeForm: 단축주소 찾기 (GetShortCutAddress)", Sub() FindShortCutAddress()},
             {"UserMemoForm", Sub() Call New UserMemoForm With {.FullConnectionFactory = cf, .UserID = "admin"}.ShowDialog()},
             {"VIPChangeForm (환자 1)", Sub()
                                            Dim frm As New VIPChangeForm With {.FullConnectionFactory = cf}
@@ -43,6 +50,7 @@ Module Program
             {"CustomerImageSignUserControl (KSNET 패드, COM1)", Sub() ShowControl(New CustomerImageSignUserControl With {.UseKSNET = True, .KSNETCOMPort = 1, .KSNETBaudRate = 9600, .SignDataRow = SignRow(), .SignColumnName = "Sign"})},
             {"CustomerImageSignUserControl (SPECOM 패드, COM1)", Sub() ShowControl(New CustomerImageSignUserControl With {.UseKSNET = True, .KSNETCOMPort = 1, .KSNETBaudRate = 9600, .SignPadModel = "SPECOM", .SignDataRow = SignRow(), .SignColumnName = "Sign"})},
             {"DictionaryComboBoxUserControl", Sub() ShowControl(LoadedDictionaryCombo())},
+            {"DictionaryComboBoxUserControl (SetText)", Sub() ShowControl(Loaded(LoadedDictionaryCombo(), Sub(c) c.SetText(InputBox("값", "SetText"), "예제")))},
             {"DictionaryListBoxComponent", Sub() ShowControl(LoadedDictionaryList())},
             {"DictionaryMasterUserControl", Sub() ShowControl(LoadedDictionaryMaster())},
             {"EnviromentIOUserControl", Sub() ShowControl(Loaded(New EnviromentIOUserControl With {.FullConnectionFactory = cf}, Sub(c) c.LoadInformation()))},
@@ -57,7 +65,7 @@ Module Program
             {"ReservationTxtBoxComponent", Sub() ShowControl(Loaded(New ReservationTxtBoxComponent With {.FullConnectionFactory = cf}, Sub(c) c.SetCustomerPK(1)))},
             {"RoadNameAddressUserControl", Sub() ShowControl(Loaded(New RoadNameAddressUserControl With {.FullConnectionFactory = cf}, Sub(c) AddHandler c.btnDSelect, AddressOf ShowSelection))},
             {"RoadNameAddress2UserControl", Sub() ShowControl(Loaded(New RoadNameAddress2UserControl(), Sub(c) AddHandler c.btnDSelect, AddressOf ShowSelection))},
-            {"ZipCodeUserControl", Sub() ShowControl(New ZipCodeUserControl With {.FullConnectionFactory = cf})}}
+            {"ZipCodeUserControl", Sub() ShowControl(Loaded(New ZipCodeUserControl With {.FullConnectionFactory = cf}, Sub(c) AddHandler c.btnDSelect, AddressOf ShowZipCode))}}
 
         Dim list As New ListBox With {.Dock = DockStyle.Fill, .IntegralHeight = False}
         list.Items.AddRange(New List(Of String)(entries.Keys).ToArray())
@@ -81,7 +89,7 @@ Module Program
         Return control
     End Function
 
-    Private Function LoadedDictionaryCombo() As Control
+    Private Function LoadedDictionaryCombo() As DictionaryComboBoxUserControl
         Dim combo As New DictionaryComboBoxUserControl With {.FullConnectionFactory = cf, .GroupKey = "예제"}
         combo.LoadInformation()
         Return combo
@@ -160,6 +168,49 @@ Module Program
         button.SetGroupMessage(customerPK)
         Return button
     End Function
+
+    ''' <summary>FindBlackNewCustomer with a typed name and birth year; shows what it returns and the listed contents.</summary>
+    Private Sub FindBlackNewCustomer()
+        Dim command As New BlackNewCustomerCommand With {.FullConnectionFactory = cf}
+        Dim contents As String = ""
+        Dim found = command.FindBlackNewCustomer(InputBox("이름", "FindBlackNewCustomer", "홍길동"), InputBox("출생연도", "FindBlackNewCustomer", "1980"), contents)
+        MessageBox.Show(found & ": " & contents, "FindBlackNewCustomer")
+    End Sub
+
+    ''' <summary>Runs one of GenDrugAmountCommand's calls; shows what it returns and the values it leaves.</summary>
+    Private Sub ShowDrugAmount(ByVal name As String, ByVal run As Func(Of GenDrugAmountCommand, Boolean))
+        Dim command As New GenDrugAmountCommand With {.FullConnectionFactory = cf}
+        Dim found = run(command)
+        MessageBox.Show(String.Format("{0}: 단축코드 {1}, 첩수 {2}, 용량 {3}, 일투 {4}, 일수 {5}, 총팩수 {6}", found, command.KeySign, command.ChupSu, command.Weight, command.DAYTU, command.TxCount, command.PakSu), name)
+    End Sub
+
+    ''' <summary>The five typed values handed to AppendGenDrugAmount.</summary>
+    Private Function AppendDrugAmount(ByVal command As GenDrugAmountCommand) As Boolean
+        Dim v = InputBox("첩수 용량 일투 일수 총팩수", "AppendGenDrugAmount", "20 60 2 3 40").Split(" "c)
+        command.ChupSu = CSng(v(0)) : command.Weight = CInt(v(1)) : command.DAYTU = CSng(v(2)) : command.TxCount = CInt(v(3)) : command.PakSu = CSng(v(4))
+        Return command.AppendGenDrugAmount()
+    End Function
+
+    ''' <summary>Runs an insert of DictionaryDBControl on a typed group; shows what it returns and the group's
+    ''' values (DictionarayDS: all, DictionarayInfoDS: the visible ones).</summary>
+    Private Sub EditDictionary(ByVal insert As Func(Of DictionaryDBControl, String, Boolean))
+        Dim dictionary As New DictionaryDBControl With {.FullConnectionFactory = cf}
+        Dim group = InputBox("그룹", "DictionaryDBControl", "예제")
+        Dim found = insert(dictionary, group)
+        Dim values = Function(ds As DataSet) String.Join(", ", From r In ds.Tables(0).Select("", "Seq") Select CStr(r("Value")))
+        MessageBox.Show(String.Format("{0}{1}전체: {2}{1}표시: {3}", found, vbCrLf, values(dictionary.DictionarayDS(group)), values(dictionary.DictionarayInfoDS(group))), "DictionaryDBControl")
+    End Sub
+
+    ''' <summary>GetShortCutAddress with a typed alias; shows what it returns and leaves in ZipCode, Address and ShortCutName.</summary>
+    Private Sub FindShortCutAddress()
+        Dim form As New ShortCutZipCodeForm With {.FullConnectionFactory = cf}
+        Dim found = form.GetShortCutAddress(InputBox("단축주소 이름", "GetShortCutAddress"))
+        MessageBox.Show(found & ": " & form.ZipCode & " | " & form.Address & " | " & form.ShortCutName, "GetShortCutAddress")
+    End Sub
+
+    Private Sub ShowZipCode(ByVal hsResult As Hashtable, ByVal e As EventArgs)
+        MessageBox.Show(CStr(hsResult("ZIPCode")) & " | " & CStr(hsResult("Address")), "btnDSelect")
+    End Sub
 
     Private Sub ShowSelection(ByVal sender As Object, ByVal e As ZipCodeEventArgs)
         MessageBox.Show(e.ZipCode & " | " & e.RoadNameAddress & " | " & e.Address, "btnDSelect")
