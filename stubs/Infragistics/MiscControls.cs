@@ -63,33 +63,39 @@ namespace Infragistics.Win.Misc
         }
     }
 
-    // Shows its control in a drop-down under the control that owns the container.
-    public class UltraPopupControlContainer : Component
+    // Shows its control at the mouse in a borderless window of the control's size, closed by Close()
+    // or by a mouse press outside it. (A ToolStripDropDown is laid out by Mono with an offset that
+    // pushes the control's lower edge out of sight.)
+    public class UltraPopupControlContainer : Component, IMessageFilter
     {
-        ToolStripDropDown dropDown;
+        Form popup;
         public UltraPopupControlContainer(IContainer container) { container?.Add(this); }
         public Control PopupControl { get; set; }
 
         public void Show()
         {
-            var owner = PopupControl?.Parent is ToolStripDropDown ? null : PopupControl?.Parent;
-            Show(owner, Cursor.Position);
-        }
-
-        void Show(Control owner, Point screen)
-        {
             if (PopupControl == null) return;
-            if (dropDown == null)
+            if (popup == null)
             {
+                popup = new Form { FormBorderStyle = FormBorderStyle.None, ShowInTaskbar = false, StartPosition = FormStartPosition.Manual, ClientSize = PopupControl.Size, Owner = PopupControl.FindForm() };
                 PopupControl.Parent?.Controls.Remove(PopupControl);
+                PopupControl.Location = Point.Empty;
                 PopupControl.Visible = true;
-                dropDown = new ToolStripDropDown { Padding = Padding.Empty };
-                dropDown.Items.Add(new ToolStripControlHost(PopupControl) { Margin = Padding.Empty, Padding = Padding.Empty, AutoSize = false, Size = PopupControl.Size });
+                popup.Controls.Add(PopupControl);
+                Application.AddMessageFilter(this);
             }
-            dropDown.Show(screen);
+            popup.Location = Cursor.Position;
+            popup.Show();
         }
 
-        public void Close() { dropDown?.Close(); }
+        public void Close() { popup?.Hide(); }
+
+        bool IMessageFilter.PreFilterMessage(ref Message m)
+        {
+            const int WM_LBUTTONDOWN = 0x201, WM_RBUTTONDOWN = 0x204;
+            if ((m.Msg == WM_LBUTTONDOWN || m.Msg == WM_RBUTTONDOWN) && popup.Visible && Control.FromChildHandle(m.HWnd)?.FindForm() != popup) popup.Hide();
+            return false;
+        }
     }
 
     // Lays the container's controls out in rows from left to right, centred as the alignments say.
