@@ -170,7 +170,9 @@ Friend Class OtherPeopleAccountInfoForm
 
             workbook.Save(Path)
 
-            System.Diagnostics.Process.Start(Path)
+            ' Mono (6.6 and later) finds the desktop's opener but never starts it for a file, so where there
+            ' are no drive letters the file is handed to xdg-open by name.
+            If IO.Path.DirectorySeparatorChar = "\"c Then System.Diagnostics.Process.Start(Path) Else System.Diagnostics.Process.Start("xdg-open", """" & Path.Replace("\"c, "/"c) & """")
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default

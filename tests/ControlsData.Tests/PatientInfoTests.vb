@@ -77,11 +77,19 @@ Public Class PatientInfoTests
         Dim drive = Path.Combine(Path.GetTempPath(), "export-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(drive)
         Environment.SetEnvironmentVariable("SystemDrive", drive)
+        Environment.SetEnvironmentVariable("PATH", Path.Combine(_standIn.RepoRoot, "stubs", "OpenFile") & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
         Dim command As New OtherPeopleAccountInfoCommand With {.FullConnectionFactory = _factory}
         Dim form = Shown(CType(Open("OtherPeopleAccountInfoForm"), Form))
         Click(form, "btnExcel_Click")
         Dim sheet = File.ReadAllText(Path.Combine(drive, "가족소계집계.xls"))
         Assert.Contains("소개자", sheet)
+        ' The file is then opened: the opener stand-in lists it in opened.log beside it.
+        Dim opened = Path.Combine(drive, "opened.log")
+        For i = 1 To 100
+            If File.Exists(opened) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Contains("가족소계집계.xls", File.ReadAllText(opened))
         form.Close()
     End Sub
 
