@@ -85,11 +85,12 @@ Public Class PatientInfoTests
         Assert.Contains("소개자", sheet)
         ' The file is then opened: the opener stand-in lists it in opened.log beside it.
         Dim opened = Path.Combine(drive, "opened.log")
+        Dim listed = Function() File.Exists(opened) AndAlso File.ReadAllText(opened).Contains("가족소계집계.xls")
         For i = 1 To 100
-            If File.Exists(opened) Then Exit For
+            If listed() Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Assert.Contains("가족소계집계.xls", File.ReadAllText(opened))
+        Assert.True(listed())
         form.Close()
     End Sub
 
