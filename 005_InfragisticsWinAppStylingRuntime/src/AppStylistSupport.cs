@@ -1809,6 +1809,8 @@ namespace Infragistics.Win.AppStyling.Runtime
 			}
 
 			this.RoleExplorer.RefreshResources();
+			this.BumpResourcesListVersion();
+			this.SetIsDirty(true);
 
 			if (promoteResource)
 				this.RefreshPropertyEditor(true);
@@ -2050,8 +2052,8 @@ namespace Infragistics.Win.AppStyling.Runtime
 			FileInfo fileInfo = new FileInfo(fileName);
 			if (fileInfo.Exists == false)
 			{
-				image.Save(fileName, System.Drawing.Imaging.ImageFormat.Png);
-				exportSuccessful = true;
+				exportSuccessful = this.ExportImage(image, fileName, 
+					System.Drawing.Imaging.ImageFormat.Png, ref conflictAction);
 			}
 			else
 			{
