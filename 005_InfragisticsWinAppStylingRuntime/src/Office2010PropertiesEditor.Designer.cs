@@ -170,6 +170,7 @@ namespace Infragistics.Win.AppStyling.Runtime
         {
             tcsddTransformColor.ColorChanged += new ColorChangedEventHandler(tcsddTransformColor_ColorChanged);
             this.cboColorScheme.ValueChanged += new System.EventHandler(this.cboColorScheme_ValueChanged);
+            this.chkApply.CheckedChanged += new System.EventHandler(this.chkApply_CheckedChanged);
         }
 
         #endregion // HookEvents
@@ -181,6 +182,7 @@ namespace Infragistics.Win.AppStyling.Runtime
             tcsddTransformColor.ColorChanged -= new ColorChangedEventHandler(tcsddTransformColor_ColorChanged);
 
             this.cboColorScheme.ValueChanged -= new System.EventHandler(this.cboColorScheme_ValueChanged);
+            this.chkApply.CheckedChanged -= new System.EventHandler(this.chkApply_CheckedChanged);
         }
 
         #endregion // UnhookEvents
@@ -311,6 +313,9 @@ namespace Infragistics.Win.AppStyling.Runtime
 
             bool enabled = checkEditor.Checked;
             this.tcsddTransformColor.Enabled = enabled;
+
+            if (!this.HasApplicationStyleLibrary)
+                return;
 
             bool success = this.AppStylistSupport.RequestPropChange(this.ApplicationStyleLibrary, "Office2010CustomBlendColor", this.Office2010CustomBlendColorResolved);
 
