@@ -207,6 +207,7 @@ namespace Infragistics.Win.AppStyling.Runtime
             tcsddTransformColor.ColorChanged += new ColorChangedEventHandler(tcsddTransformColor_ColorChanged);
             this.cboColorScheme.ValueChanged += new System.EventHandler(this.cboColorScheme_ValueChanged);
             this.cboTheme.ValueChanged += new EventHandler(cboTheme_ValueChanged);
+            this.chkApply.CheckedChanged += new System.EventHandler(this.chkApply_CheckedChanged);
             
         }
 
@@ -220,6 +221,7 @@ namespace Infragistics.Win.AppStyling.Runtime
 
             this.cboColorScheme.ValueChanged -= new System.EventHandler(this.cboColorScheme_ValueChanged);
             this.cboTheme.ValueChanged -= new EventHandler(cboTheme_ValueChanged);
+            this.chkApply.CheckedChanged -= new System.EventHandler(this.chkApply_CheckedChanged);
         }
 
         #endregion // UnhookEvents
@@ -241,6 +243,7 @@ namespace Infragistics.Win.AppStyling.Runtime
                 if (hasApplicationStyleLibrary)
                 {
                     this.cboColorScheme.Value = this.ApplicationStyleLibrary.Office2013ColorScheme;
+                    this.cboTheme.Value = this.ApplicationStyleLibrary.Office2013Theme;
 
                     this.tcsddTransformColor.Color = this.ApplicationStyleLibrary.Office2013CustomBlendColor;
                     this.chkApply.Checked = !this.tcsddTransformColor.Color.IsEmpty;
@@ -248,6 +251,7 @@ namespace Infragistics.Win.AppStyling.Runtime
                 else
                 {
                     this.cboColorScheme.Value = Office2013ColorScheme.Default;
+                    this.cboTheme.Value = Office2013Theme.Default;
                     this.tcsddTransformColor.Color = System.Drawing.Color.Empty;
                     this.chkApply.Checked = false;
                 }
@@ -350,6 +354,9 @@ namespace Infragistics.Win.AppStyling.Runtime
 
             bool enabled = checkEditor.Checked;
             this.tcsddTransformColor.Enabled = enabled;
+
+            if (!this.HasApplicationStyleLibrary)
+                return;
 
             bool success = this.AppStylistSupport.RequestPropChange(this.ApplicationStyleLibrary, "Office2013CustomBlendColor", this.Office2013CustomBlendColorResolved);
 
