@@ -64,6 +64,7 @@ namespace  Infragistics.Win.AppStyling.Runtime
 			// cboButtonStyle
 			// 
 			this.cboButtonStyle.DropDownResizeHandleStyle = Infragistics.Win.DropDownResizeHandleStyle.Standard;
+			this.cboButtonStyle.DropDownStyle = Infragistics.Win.DropDownStyle.DropDownList;
 			this.cboButtonStyle.Location = new System.Drawing.Point(148, 38);
 			this.cboButtonStyle.Name = "cboButtonStyle";
 			this.cboButtonStyle.Size = new System.Drawing.Size(144, 23);
