@@ -179,12 +179,14 @@ namespace Infragistics.Win.AppStyling.Runtime
 		{
 			this.tcsddTransformColor.ColorChanged += new ColorChangedEventHandler(this.tcsddTransformColor_ColorChanged);
 			this.cboColorScheme.ValueChanged += new EventHandler(this.cboColorScheme_ValueChanged);
+			this.chkApply.CheckedChanged += new EventHandler(this.chkApply_CheckedChanged);
 		}
 
 		private void UnhookEvents()
 		{
 			this.tcsddTransformColor.ColorChanged -= new ColorChangedEventHandler(this.tcsddTransformColor_ColorChanged);
 			this.cboColorScheme.ValueChanged -= new EventHandler(this.cboColorScheme_ValueChanged);
+			this.chkApply.CheckedChanged -= new EventHandler(this.chkApply_CheckedChanged);
 		}
 
 		/// <summary>
