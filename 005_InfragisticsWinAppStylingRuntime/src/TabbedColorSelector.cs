@@ -106,7 +106,7 @@ namespace Infragistics.Win.AppStyling.Runtime
 	/// <summary>
 	/// Internal drop down control hosting a shared TabbedColorSelector.
 	/// </summary>
-	[ Designer( "Infragistics.Win.AppStyling.Runtime.ColorDropDownBaseDesigner, Fensarix.Win.v20.1.Design, Version=20.1.20201.42, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof( System.ComponentModel.Design.IDesigner ) ) ]
+	[ Designer( "Infragistics.Win.AppStyling.Runtime.ColorDropDownBaseDesigner, Infragistics4.Win.v20.1.Design, Version=20.1.20201.42, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof( System.ComponentModel.Design.IDesigner ) ) ]
 	class TabbedColorSelectorDropDown : ColorDropDownBase
 	{
 		private System.ComponentModel.IContainer components = null;
