@@ -1,6 +1,6 @@
 -- InsuPx: the fee schedule ("Suga"), replaced whole by the fee-schedule update (009 J3/J31).
 
--- Fee-schedule version: 009 MainForm.3 LocalSugaVersion (SELECT VERSION FROM VERSION), one row
+-- Fee-schedule version: OKAdmin's MainForm.LocalSugaVersion (SELECT VERSION FROM VERSION), one row
 -- whose text holds "(yymmdd배포)".
 CREATE TABLE [dbo].[VERSION] (
   [VERSION] nvarchar(100) NULL

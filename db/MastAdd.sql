@@ -1,6 +1,6 @@
 -- MastAdd: patient images.
 
--- Patient images: checked by 009 MainForm.4 (DBCC CHECKTABLE on MastAdd.tbImage). On SQL Server
+-- Patient images: checked by OKAdmin's MainForm (DBCC CHECKTABLE on MastAdd.tbImage). On SQL Server
 -- this is a FILESTREAM table; here the image is a plain varbinary(max).
 CREATE TABLE [dbo].[tbImage] (
   [PK] int IDENTITY(1,1) NOT NULL,

@@ -1,7 +1,7 @@
 -- MasterDB: the clinic's main database (settings, patients, reservations, receipts and the
 -- tables behind the 012 user controls). Columns and types are those the project's SQL uses.
 
--- Key/value settings: 009 MainForm.3 (DB-structure version), SvrConnectedComputerListsForm,
+-- Key/value settings: OKAdmin's MainForm (DB-structure version), SvrConnectedComputerListsForm,
 -- 004 ESignAutoSetupForm (UPDATEHosp), 012 DatabaseUserSetting callers (SMS, beacon).
 CREATE TABLE [dbo].[t_HospSetup] (
   [HS_Key] nvarchar(100) NOT NULL,

@@ -1,6 +1,6 @@
 -- UpgradeScriptDB: the database of the DB-structure update server (a second server instance).
 
--- Published structure versions: 009 MainForm.3 GetUpSrvDBStructureVer (SELECT TOP 1 ... ORDER BY
+-- Published structure versions: OKAdmin's MainForm.GetUpSrvDBStructureVer (SELECT TOP 1 ... ORDER BY
 -- versionPK DESC). StartScriptPK..EndScriptPK is the UpgradeTB range for that version.
 CREATE TABLE [dbo].[VersionTB] (
   [versionPK] int IDENTITY(1,1) NOT NULL,
@@ -10,7 +10,7 @@ CREATE TABLE [dbo].[VersionTB] (
   CONSTRAINT [PK_VersionTB] PRIMARY KEY ([versionPK])
 );
 
--- Structure-update scripts: 009 MainForm.6 UpgradeDBStructureScriptMethod runs each Scripts value
+-- Structure-update scripts: OKAdmin's MainForm.UpgradeDBStructureScriptMethod runs each Scripts value
 -- on the local server, in scriptPK order.
 CREATE TABLE [dbo].[UpgradeTB] (
   [scriptPK] int IDENTITY(1,1) NOT NULL,

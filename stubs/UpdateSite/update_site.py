@@ -1,7 +1,7 @@
 #!/usr/bin/env python3
 # Stands in for OKAdmin's update web site (setting OKAdminUpdateServerName, code default
 # http://updates.example/okadminupdate/): serves the files of one folder over HTTP on 127.0.0.1 --
-# sugaVersion.txt, sugaFiles.zip, OKNetAdminVersion.txt, OKNetAdminSetup.exe (009 MainForm.6/.7
+# sugaVersion.txt, sugaFiles.zip, OKNetAdminVersion.txt, OKNetAdminSetup.exe (OKAdmin's MainForm
 # through 002 HtmlUpdate.Download).
 #   python3 stubs/UpdateSite/update_site.py --port 8531 --root <folder>
 # make_sample.py writes a sample folder for tries.

@@ -1,5 +1,5 @@
 // Stands in for the OK관리툴 installer OKNetAdminSetup.exe that OKAdmin's self-update downloads and
-// starts with "/w /v /qb" (009 MainForm.7): it installs nothing and only records that it ran, with
+// starts with "/w /v /qb" (OKAdmin's MainForm): it installs nothing and only records that it ran, with
 // its arguments, in OKNetAdminSetup.ran beside itself.
 using System;
 using System.IO;
