@@ -1,6 +1,6 @@
--- Holiday: lot-number postal codes (replaced whole by the fee-schedule update, 009 J3/J31).
+-- Holiday: lot-number postal codes (replaced whole by OKAdmin's fee-schedule update).
 
--- Postal-code search: 012 ZipCodeDAO (SIDO + ' ' + GUGUN + ' ' + DONG, DONG LIKE 'x%').
+-- Postal-code search: the controls library's ZipCodeDAO (SIDO + ' ' + GUGUN + ' ' + DONG, DONG LIKE 'x%').
 CREATE TABLE [dbo].[zipcode] (
   [ID] int NOT NULL,
   [ZIPCode] nvarchar(7) NULL,

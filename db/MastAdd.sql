@@ -8,7 +8,7 @@ CREATE TABLE [dbo].[tbImage] (
   CONSTRAINT [PK_tbImage] PRIMARY KEY ([PK])
 );
 
--- Patient photos: 012 OKChannelDAO (SELECT * FROM MastAdd.dbo.tbFace WHERE Customer_PK = @CustomerPK).
+-- Patient photos: the controls library's OKChannelDAO (SELECT * FROM MastAdd.dbo.tbFace WHERE Customer_PK = @CustomerPK).
 CREATE TABLE [dbo].[tbFace] (
   [Customer_PK] int NOT NULL,
   [CustFace] varbinary(max) NULL,

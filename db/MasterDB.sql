@@ -1,18 +1,18 @@
 -- MasterDB: the clinic's main database (settings, patients, reservations, receipts and the
--- tables behind the 012 user controls). Columns and types are those the project's SQL uses.
+-- tables behind the controls library's user controls). Columns and types are those the project's SQL uses.
 
 -- Key/value settings: OKAdmin's MainForm (DB-structure version), SvrConnectedComputerListsForm,
--- 004 ESignAutoSetupForm (UPDATEHosp), 012 DatabaseUserSetting callers (SMS, beacon).
+-- ESignAutoSetupForm (UPDATEHosp), the controls library's DatabaseUserSetting callers (SMS, beacon).
 CREATE TABLE [dbo].[t_HospSetup] (
   [HS_Key] nvarchar(100) NOT NULL,
   [HS_Value] ntext NULL,
   CONSTRAINT [PK_t_HospSetup] PRIMARY KEY ([HS_Key])
 );
 
--- 004 ESignAutoSetupForm.UPDATEHosp only switches an existing '0' row to '1' and never inserts it.
+-- ESignAutoSetupForm.UPDATEHosp only switches an existing '0' row to '1' and never inserts it.
 INSERT INTO [t_HospSetup] ([HS_Key],[HS_Value]) VALUES (N'KSI-전자서명모듈사용', N'0');
 
--- Patients: 012 GrpMsgDAO, MPatientSearchDAO, OKChannelDAO, OtherPeopleAccountInfoDAO, VIPChangeDAO.
+-- Patients: the controls library's GrpMsgDAO, MPatientSearchDAO, OKChannelDAO, OtherPeopleAccountInfoDAO, VIPChangeDAO.
 -- sex: 0 = female, 1 = male. SMSRefuse: '1' = refuses SMS.
 CREATE TABLE [dbo].[CUSTOMER] (
   [Customer_PK] int IDENTITY(1,1) NOT NULL,
@@ -32,7 +32,7 @@ CREATE TABLE [dbo].[CUSTOMER] (
   CONSTRAINT [PK_CUSTOMER] PRIMARY KEY ([Customer_PK])
 );
 
--- Names to warn about: 012 BlackNewCustomerDAO (updatable). Name is a LIKE pattern;
+-- Names to warn about: the controls library's BlackNewCustomerDAO (updatable). Name is a LIKE pattern;
 -- Birthyear is four characters, '0000' = unknown year.
 CREATE TABLE [dbo].[BlackNewCustomer] (
   [PK] int IDENTITY(1,1) NOT NULL,
@@ -42,7 +42,7 @@ CREATE TABLE [dbo].[BlackNewCustomer] (
   CONSTRAINT [PK_BlackNewCustomer] PRIMARY KEY ([PK])
 );
 
--- Word lists per group: 012 DictionaryDAO (updatable).
+-- Word lists per group: the controls library's DictionaryDAO (updatable).
 CREATE TABLE [dbo].[DictionaryM] (
   [PK] int IDENTITY(1,1) NOT NULL,
   [GroupKey] nvarchar(50) NULL,
@@ -52,7 +52,7 @@ CREATE TABLE [dbo].[DictionaryM] (
   CONSTRAINT [PK_DictionaryM] PRIMARY KEY ([PK])
 );
 
--- Saved settings files: 012 EnviromentIODAO (updatable). FileIO holds a .reg or .xml file.
+-- Saved settings files: the controls library's EnviromentIODAO (updatable). FileIO holds a .reg or .xml file.
 CREATE TABLE [dbo].[tEnvironmentIO] (
   [PK] int IDENTITY(1,1) NOT NULL,
   [FileRegDte] datetime NULL,
@@ -63,7 +63,7 @@ CREATE TABLE [dbo].[tEnvironmentIO] (
   CONSTRAINT [PK_tEnvironmentIO] PRIMARY KEY ([PK])
 );
 
--- Herbal-dose shortcuts: 012 GenDrugAmountDAO (updatable).
+-- Herbal-dose shortcuts: the controls library's GenDrugAmountDAO (updatable).
 CREATE TABLE [dbo].[tdic4gendrugamount] (
   [PK] int IDENTITY(1,1) NOT NULL,
   [KeySign] nvarchar(20) NULL,
@@ -76,7 +76,7 @@ CREATE TABLE [dbo].[tdic4gendrugamount] (
   CONSTRAINT [PK_tdic4gendrugamount] PRIMARY KEY ([PK])
 );
 
--- Group-message groups: 012 GrpMsgDAO (updatable; a new group's PK is read back at once).
+-- Group-message groups: the controls library's GrpMsgDAO (updatable; a new group's PK is read back at once).
 CREATE TABLE [dbo].[GrpMsgMst] (
   [PK] int IDENTITY(1,1) NOT NULL,
   [GrpName] nvarchar(50) NULL,
@@ -85,7 +85,7 @@ CREATE TABLE [dbo].[GrpMsgMst] (
   CONSTRAINT [PK_GrpMsgMst] PRIMARY KEY ([PK])
 );
 
--- Messages of a group: 012 GrpMsgDAO (updatable). StartCase '오늘' or 'n일 후'; ReservationTime 'HH:mm'.
+-- Messages of a group: the controls library's GrpMsgDAO (updatable). StartCase '오늘' or 'n일 후'; ReservationTime 'HH:mm'.
 CREATE TABLE [dbo].[GrpMsgCMst] (
   [PK] int IDENTITY(1,1) NOT NULL,
   [GrpPK] int NULL,
@@ -100,10 +100,10 @@ CREATE TABLE [dbo].[GrpMsgCMst] (
   CONSTRAINT [PK_GrpMsgCMst] PRIMARY KEY ([PK])
 );
 
--- Saved SMS phrases, with an optional MMS image: 016 SMSFavoriteForm (the phrase picker of 012's SMS settings).
+-- Saved SMS phrases, with an optional MMS image: the SMS manager's SMSFavoriteForm (the phrase picker of the SMS settings).
 CREATE TABLE [dbo].[SMSFavorite] ([PK] int IDENTITY(1,1) NOT NULL, [Seq] int NULL, [Title] nvarchar(50) NULL, [Message] nvarchar(2000) NULL, [FileName] nvarchar(260) NULL, [FileData] varbinary(max) NULL, CONSTRAINT [PK_SMSFavorite] PRIMARY KEY ([PK]));
 
--- Privacy-consent signatures: 012 ImageSignDAO (updatable). Images are PNG bytes.
+-- Privacy-consent signatures: the controls library's ImageSignDAO (updatable). Images are PNG bytes.
 CREATE TABLE [dbo].[PersonInfoAgreement] (
   [PK] int IDENTITY(1,1) NOT NULL,
   [Customer_PK] int NULL,
@@ -121,7 +121,7 @@ CREATE TABLE [dbo].[PersonInfoAgreement] (
   CONSTRAINT [PK_PersonInfoAgreement] PRIMARY KEY ([PK])
 );
 
--- Reservations: 012 OKChannelDAO, ReservationTxtBoxDAO. Res_Date is the day as 'yyyy-MM-dd',
+-- Reservations: the controls library's OKChannelDAO, ReservationTxtBoxDAO. Res_Date is the day as 'yyyy-MM-dd',
 -- which both compare with a 'yyyy-MM-dd' string (equal to today, or from today on).
 CREATE TABLE [dbo].[Reservation_New] (
   [Res_Key] int IDENTITY(1,1) NOT NULL,
@@ -130,7 +130,7 @@ CREATE TABLE [dbo].[Reservation_New] (
   CONSTRAINT [PK_Reservation_New] PRIMARY KEY ([Res_Key])
 );
 
--- Payments: 012 OtherPeopleAccountInfoDAO (sums per patient; TxDate BETWEEN two 'yyyy-MM-dd' dates).
+-- Payments: the controls library's OtherPeopleAccountInfoDAO (sums per patient; TxDate BETWEEN two 'yyyy-MM-dd' dates).
 CREATE TABLE [dbo].[receipt] (
   [Customer_PK] int NULL,
   [TxDate] varchar(10) NULL,
@@ -139,7 +139,7 @@ CREATE TABLE [dbo].[receipt] (
   [General_Money] int NULL
 );
 
--- Address shortcuts: 012 ShortCutZipCodeDAO (updatable, key SangZipPK).
+-- Address shortcuts: the controls library's ShortCutZipCodeDAO (updatable, key SangZipPK).
 CREATE TABLE [dbo].[SangZip] (
   [SangZipPK] int IDENTITY(1,1) NOT NULL,
   [CallSign] nvarchar(50) NULL,

@@ -20,6 +20,6 @@ CREATE TABLE [dbo].[UpgradeTB] (
   CONSTRAINT [PK_UpgradeTB] PRIMARY KEY ([scriptPK])
 );
 
--- 009 DB-structure update (J4 at start, J30 by hand) needs one VersionTB row, or it ends as
+-- OKAdmin's DB-structure update (at start, or by hand) needs one VersionTB row, or it ends as
 -- "not received". Version 0000.00.00 is what MasterDB starts with; its script range is empty.
 INSERT INTO [VersionTB] ([version],[StartScriptPK],[EndScriptPK]) VALUES (N'0000.00.00', 0, 0);

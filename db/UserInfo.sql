@@ -1,12 +1,12 @@
 -- UserInfo: per-user and shared notes.
 
--- Reservation notice board: 012 NoticeBoardDAO. One row; INSERT INTO tResvMemo VALUES(@Memo)
+-- Reservation notice board: the controls library's NoticeBoardDAO. One row; INSERT INTO tResvMemo VALUES(@Memo)
 -- gives no column list, so Memo is the only column.
 CREATE TABLE [dbo].[tResvMemo] (
   [Memo] nvarchar(max) NULL
 );
 
--- Per-user memo pad: 012 UserMemoDAO (updatable). Memo is RTF text.
+-- Per-user memo pad: the controls library's UserMemoDAO (updatable). Memo is RTF text.
 CREATE TABLE [dbo].[UserMemo] (
   [PK] int IDENTITY(1,1) NOT NULL,
   [UserID] nvarchar(50) NULL,

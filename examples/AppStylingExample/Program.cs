@@ -1,4 +1,4 @@
-// Example caller of the application-styling runtime (005): it creates AppStylistSupport, and
+// Example caller of the application-styling runtime: it creates AppStylistSupport, and
 // puts its style set list, role explorer and property editor on a window; where the component
 // is refused (its licence check), the window shows the refusal instead.
 using System;

@@ -1,5 +1,5 @@
 // Stand-in for the parts of the application-styling runtime assembly (Infragistics AppStylist
-// runtime) that the checkout of 005 lacks: the base classes of its editors, and the role and
+// runtime) that the checkout of the runtime lacks: the base classes of its editors, and the role and
 // resource trees, role/component/appearance editors, style set drop-down and colour selector it
 // hosts. Plain Windows Forms controls: each keeps what it is given and shows it as a list; the
 // styling engine's own editing UI is not here.

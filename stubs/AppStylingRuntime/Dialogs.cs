@@ -1,5 +1,5 @@
 // Stand-in for the dialogs of the application-styling runtime assembly (Infragistics AppStylist
-// runtime) that the checkout of 005 lacks. Their editing UI belongs to the styling engine: each
+// runtime) that the checkout of the runtime lacks. Their editing UI belongs to the styling engine: each
 // is a plain dialog with OK and Cancel that hands back what it was given.
 using System.Drawing;
 using System.Windows.Forms;

@@ -1,6 +1,6 @@
 // Stand-in for the parts of the application-styling runtime assembly (Infragistics AppStylist
-// runtime) that the checkout of 005 lacks: the enums, delegates and helpers its classes call.
-// Compiled into 005's own project, since its classes override these types' internal members.
+// runtime) that the checkout of the runtime lacks: the enums, delegates and helpers its classes call.
+// Compiled into the runtime's own project, since its classes override these types' internal members.
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;

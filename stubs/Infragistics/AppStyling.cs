@@ -1,5 +1,5 @@
 // Stand-in for the Infragistics application-styling object model, namespaces
-// Infragistics.Win.AppStyling and .Definitions, as the styling runtime (005) calls it. The styling
+// Infragistics.Win.AppStyling and .Definitions, as the styling runtime calls it. The styling
 // engine itself (reading and writing .isl style libraries, applying styles to live controls) is
 // not here: a style library keeps its style sets, resources and settings in memory, and the
 // operations that belong to the engine's file format say so with NotSupportedException.

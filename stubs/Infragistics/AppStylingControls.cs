@@ -1,4 +1,4 @@
-// Stand-in for the Infragistics Windows Forms controls: the members the styling runtime (005)
+// Stand-in for the Infragistics Windows Forms controls: the members the styling runtime
 // uses on the label, group box, check editor and tab control of the programs' screens
 // (Infragistics.Win.Misc, .UltraWinEditors, .UltraWinTabControl), the combo editor on the Windows
 // Forms ComboBox, and the types of .UltraWinTree and .UltraWinListView it names.

@@ -1,5 +1,5 @@
 // Stand-in for the Infragistics Windows Forms controls, namespace Infragistics.Win: what the
-// styling runtime (005) uses besides the programs' screens: the appearance members its editors
+// styling runtime uses besides the programs' screens: the appearance members its editors
 // set, the UI elements and draw/data filters of its colour picker, and the enums of its editors.
 // Here an AppearanceBase is an Appearance with the members only the styling model reads, so it
 // shows on every control that takes an Appearance.

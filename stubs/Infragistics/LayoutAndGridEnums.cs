@@ -1,5 +1,5 @@
 // Stand-in for the Infragistics Windows Forms controls: enums of Infragistics.Win.Layout and
-// Infragistics.Win.UltraWinGrid (namespaces the styling runtime, 005, imports and the controls
+// Infragistics.Win.UltraWinGrid (namespaces the styling runtime imports and the controls
 // library's designers set).
 namespace Infragistics.Win.Layout
 {

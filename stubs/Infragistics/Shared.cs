@@ -1,6 +1,6 @@
 // Stand-in for the Infragistics shared assembly, namespace Infragistics.Shared: the licence
 // attribute, licence provider and licence type, the component base class and the resource
-// customizer, as the styling runtime (005) names them. The vendor's licence check can't be had:
+// customizer, as the styling runtime names them. The vendor's licence check can't be had:
 // the provider always refuses, so a licensed component's construction ends in LicenseException.
 using System;
 using System.ComponentModel;

@@ -1,5 +1,5 @@
 // Stand-in for the Infragistics Windows Forms controls, namespace Infragistics.Win.UltraMessageBox:
-// the message box manager of the styling runtime (005), shown with the Windows Forms MessageBox.
+// the message box manager of the styling runtime, shown with the Windows Forms MessageBox.
 using System;
 using System.ComponentModel;
 using System.Windows.Forms;

@@ -2,7 +2,7 @@
 # Stands in for OKAdmin's update web site (setting OKAdminUpdateServerName, code default
 # http://updates.example/okadminupdate/): serves the files of one folder over HTTP on 127.0.0.1 --
 # sugaVersion.txt, sugaFiles.zip, OKNetAdminVersion.txt, OKNetAdminSetup.exe (OKAdmin's MainForm
-# through 002 HtmlUpdate.Download).
+# through MELNOLIA's HtmlUpdate.Download).
 #   python3 stubs/UpdateSite/update_site.py --port 8531 --root <folder>
 # make_sample.py writes a sample folder for tries.
 import argparse

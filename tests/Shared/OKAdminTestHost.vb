@@ -1,4 +1,4 @@
-' Test host for OKAdmin (009) and the programs beside it: roots the settings file and the program
+' Test host for OKAdmin and the programs beside it: roots the settings file and the program
 ' folders in a temp folder (FilePathSupportBase roots them at %SystemDrive% where there are no drive
 ' letters), points the settings at a SqlServerStandIn, and answers the modal dialogs the code opens
 ' (MessageBox, OKChartMsgBox, ...) while a test drives a form, keeping their texts.

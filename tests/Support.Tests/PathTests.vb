@@ -43,7 +43,7 @@ Public Class PathTests
             IO.File.WriteAllText(Path.Combine(folder, name & ".mdf"), "")
             If name <> "RecData" Then IO.File.WriteAllText(Path.Combine(folder, name & ".ldf"), "")
         Next
-        ' Friend in 002 and called by nothing yet: reached the way a caller inside 002 would.
+        ' Friend in MELNOLIA and called by nothing yet: reached the way a caller inside MELNOLIA would.
         Dim check = GetType(FilePathSupportBase).GetMethod("CheckAllDataExistsInDataFolder", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
 
         Assert.False(CBool(check.Invoke(New FilePathSupportBase, {GetType(OKChartDatabaseNames), folder})))
