@@ -25,7 +25,7 @@ Namespace ELNOREN.OKAdmin.Support
 
                     For Each name In System.Enum.GetNames(GetType(OKChartDatabaseNames))
 
-                        If LCase(dbName.ToString) = LCase(name) Then
+                        If LCase(dbName.ToString) = LCase(name) AndAlso LCase(srv.Databases(i).Name) = LCase(dbName.ToString) Then
                             Return True
                         End If
 
