@@ -40,6 +40,8 @@ Namespace ELNOREN.OKAdmin.Support
 				Return 0
 			Catch ex As Exception
 				Return -1
+			Finally
+				service.Dispose()
 			End Try
 		End Function
 
@@ -59,6 +61,8 @@ Namespace ELNOREN.OKAdmin.Support
 				Return 0
 			Catch ex As Exception
 				Return -1
+			Finally
+				service.Dispose()
 			End Try
 		End Function
 
