@@ -272,7 +272,7 @@ Public Class SQLServerSupport
     ''' </summary>
     Protected Friend Function IsLoginExist(ByVal srv As Server, ByVal loginName As String) As Boolean
 
-        If srv.Logins.Item(loginName).HasAccess Then
+        If srv.Logins.Item(loginName) IsNot Nothing AndAlso srv.Logins.Item(loginName).HasAccess Then
             Return True
         End If
 
