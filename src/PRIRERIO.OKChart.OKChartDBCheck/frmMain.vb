@@ -275,6 +275,7 @@ Public Class frmMain
                     pInstName = instName
                     pPort = PortNo
                 End If
+                regKey.Close()
             End If
         End If
 
@@ -286,6 +287,7 @@ Public Class frmMain
 
         If Not (m_UDPClientSend Is Nothing) Then
             m_IsSended = False
+            m_UDPClientSend.Close()
             m_UDPClientSend = Nothing
         End If
         m_UDPClientSend = New UdpClient()
@@ -381,8 +383,8 @@ Public Class frmMain
                                 Do
                                     System.Windows.Forms.Application.DoEvents()
                                 Loop Until m_IsSended = True
-                                m_IsSended = False
                             End If
+                            m_IsSended = False
 
                             endPoint = Nothing
                         Catch ex As Exception
@@ -489,8 +491,8 @@ Public Class frmMain
                             Do
                                 System.Windows.Forms.Application.DoEvents()
                             Loop Until m_IsSended = True
-                            m_IsSended = False
                         End If
+                        m_IsSended = False
                         endPoint = Nothing
                     Catch ex As Exception
                         txtLog.AppendText(ControlChars.CrLf & "*Info: " & ex.Message)
