@@ -195,6 +195,9 @@ Public Class ESignAutoSetupForm
     End Sub
 
     Private Sub btn연결_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn연결.Click
+        If m_Conn IsNot Nothing Then
+            m_Conn.Dispose()
+        End If
         m_Conn = Connection()
 
         If m_Conn IsNot Nothing Then
@@ -232,10 +235,10 @@ Public Class ESignAutoSetupForm
         Dim exep3 As New Process
         Dim exep4 As New Process
 
-        ' Relative paths resolve against the current working directory. Each WaitForExit blocks
+        ' Paths resolve against the folder of the running executable. Each WaitForExit blocks
         ' the UI thread until that program closes, so the installers run strictly one after
         ' another.
-        Dim exe1 As New ProcessStartInfo(".\ewsinstaller_full.exe")
+        Dim exe1 As New ProcessStartInfo(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ewsinstaller_full.exe"))
         exep1.StartInfo = exe1
         exep1.Start()
         exep1.WaitForExit()
@@ -244,7 +247,7 @@ Public Class ESignAutoSetupForm
 
         ' With the .NET Framework default UseShellExecute = True, the .msi and .bat files open
         ' through their shell association.
-        Dim exe2 As New ProcessStartInfo(".\SecuKitNETServer.msi")
+        Dim exe2 As New ProcessStartInfo(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SecuKitNETServer.msi"))
 
         exep2.StartInfo = exe2
         exep2.Start()
@@ -252,7 +255,7 @@ Public Class ESignAutoSetupForm
 
         ProgressBar.Value = 75
 
-        Dim exe3 As New ProcessStartInfo(".\SecuTimeStampInstaller.msi")
+        Dim exe3 As New ProcessStartInfo(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SecuTimeStampInstaller.msi"))
         exep3.StartInfo = exe3
         exep3.Start()
         exep3.WaitForExit()
@@ -260,7 +263,7 @@ Public Class ESignAutoSetupForm
         ProgressBar.Value = 100
 
         ' This batch runs after the bar has already reached 100.
-        Dim exe4 As New ProcessStartInfo(".\시점확인등록.bat")
+        Dim exe4 As New ProcessStartInfo(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "시점확인등록.bat"))
         exep4.StartInfo = exe4
         exep4.Start()
         exep4.WaitForExit()
