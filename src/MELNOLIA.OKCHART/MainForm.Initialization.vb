@@ -127,10 +127,12 @@ Partial Public Class MainForm
             pleaseWait.ShowWaitDialogUsingThread("SQL엔진을 실행하고 있습니다. 잠시 기다려 주십시오.", 9, False, Integer.MaxValue)
 
             ' SQL Server names the Windows service of a named instance "MSSQL$" plus the instance
-            ' name.
-            ServiceStart("MSSQL$" & ServerInstanceName)
-
-            pleaseWait.TerminateUsingThread()
+            ' name, and that of the default instance "MSSQLSERVER".
+            Try
+                ServiceStart(If(XMLSupport.ServerNameXML.Contains("\"), "MSSQL$" & ServerInstanceName, "MSSQLSERVER"))
+            Finally
+                pleaseWait.TerminateUsingThread()
+            End Try
         Catch ex As Exception
             OKChartCustomMsgBox.OKChartMsgBox(ex.Message.ToString, MsgBoxStyle.OkOnly, "InitializeUI 오류", OKChartCustomMsgBox.NoticeLevel.Assert)
         End Try
