@@ -283,14 +283,15 @@ Partial Public Class MainForm
                     ' called. ShowVersionInfoToStatusBarVersionPanel does this for its own
                     ' instance.
                     sconn.AutoDisconnectMode = False
-                    ' Connect errors are shown here and not rethrown. The code then falls through
-                    ' to the IsOpen check, and Nothing is returned when the connection did not
-                    ' open.
+                    ' Connect errors other than connection failures are shown here and not
+                    ' rethrown. The code then falls through to the IsOpen check, and Nothing is
+                    ' returned when the connection did not open. Connection failures go on to the
+                    ' server settings dialog below.
                     Try
 
                         sconn.Connect()
 
-                    Catch ex As Exception
+                    Catch ex As Exception When Not TypeOf ex Is ConnectionFailureException
                         MessageBox.Show(ex.ToString)
                     End Try
 
@@ -727,6 +728,7 @@ Partial Public Class MainForm
 
     Private Sub uxFindSQLServer_Click(sender As Object, e As EventArgs) Handles uxFindSQLServer.Click
         Dim srv As Server = GetSQLServer
+        If srv IsNot Nothing AndAlso srv.ConnectionContext.IsOpen Then srv.ConnectionContext.Disconnect()
 
         Dim sql As New SQLServerLists.SQLServerLists
         Dim serverName As String = String.Empty
