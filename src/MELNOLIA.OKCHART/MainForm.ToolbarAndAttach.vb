@@ -233,6 +233,7 @@ Partial Public Class MainForm
                 ' WaitForExit blocks the UI thread, so this window stays unresponsive until
                 ' the restore tool closes.
                 pr.WaitForExit()
+                pr.Dispose()
             End If
         End If
 
@@ -343,6 +344,7 @@ Partial Public Class MainForm
                     Dim SQLServer As Server = Me.GetSQLServer
                     BackupBasicPxBundlePx(SQLServer, basicPxBundlePxFolder)
                 Catch ex As Exception
+                    MessageBox.Show("일반, 묶음 DB백업시 오류가 발생했습니다. 이유: " & ex.Message)
 
                 End Try
             End If
@@ -454,7 +456,7 @@ Partial Public Class MainForm
                     MessageBox.Show("'" & _
                                     en & _
                                     "' 등록중 오류가 발생하였습니다. " & Chr(13) & Chr(13) & _
-                                    "이유 : " & ex.InnerException.InnerException.Message, _
+                                    "이유 : " & If(ex.InnerException IsNot Nothing AndAlso ex.InnerException.InnerException IsNot Nothing, ex.InnerException.InnerException.Message, ex.Message), _
                                     "데이터베이스 등록", _
                                     MessageBoxButtons.OK, _
                                     MessageBoxIcon.Information, _
