@@ -218,16 +218,19 @@ Partial Public Class MainForm
                 fileCopyingLabelTimer.Enabled = True
                 fileCopyingLabelTimer.Start()
 
-                ' 경로 같지 않을 경우에 동일 파일명의 경우 파일을 보내준다...
-                If File.Exists(backupFileFullPath) AndAlso Not Equals(backupFileFullPath, secondBackupFileFullPath) Then
-                    If File.Exists(backupFileFullPath) Then
-                        File.Delete(secondBackupFileFullPath)
+                Try
+                    ' 경로 같지 않을 경우에 동일 파일명의 경우 파일을 보내준다...
+                    If File.Exists(backupFileFullPath) AndAlso Not String.Equals(backupFileFullPath, secondBackupFileFullPath, StringComparison.OrdinalIgnoreCase) Then
+                        If File.Exists(backupFileFullPath) Then
+                            File.Delete(secondBackupFileFullPath)
+                        End If
+                        File.Copy(backupFileFullPath, secondBackupFileFullPath, True)
                     End If
-                    File.Copy(backupFileFullPath, secondBackupFileFullPath, True)
-                End If
-
-                fileCopyingLabelTimer.Stop()
-                RemoveHandler fileCopyingLabelTimer.Elapsed, AddressOf OnSecondBackupFileCopyingLabelEvent
+                Finally
+                    fileCopyingLabelTimer.Stop()
+                    RemoveHandler fileCopyingLabelTimer.Elapsed, AddressOf OnSecondBackupFileCopyingLabelEvent
+                    fileCopyingLabelTimer.Dispose()
+                End Try
             End If
 
 
@@ -241,6 +244,7 @@ Partial Public Class MainForm
 
             MessageBox.Show("백업중 오류가 발생했스니다. 이유: " & ex.Message, "백업오류", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, (MessageBoxOptions.DefaultDesktopOnly))
         Finally
+            Me.Cursor = Cursors.Default
             uxStatusBar.Panels("Info").Text = ""
             uxStatusBar.Panels("Progress").ProgressBarInfo.Value = 0
         End Try
@@ -367,8 +371,8 @@ Partial Public Class MainForm
                 rst.SqlRestore(srv)
             End If
         Catch ex As Exception
-            ' Callers receive only the inner exception's message text.
-            Throw New Exception(ex.InnerException.Message)
+            ' Callers receive only the inner exception's message text, or the exception's own when there is none.
+            Throw New Exception(If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ex.Message))
         Finally
             RemoveHandler rst.PercentComplete, AddressOf OnRestoreProgress
             rst = Nothing
