@@ -195,12 +195,14 @@ Partial Public Class MainForm
         Dim srv As Server = Me.GetSQLServer
         Dim attachedDBCount As Integer = Me.GetAttachedOKDBNames(srv).Count
         If attachedDBCount < [Enum].GetValues(GetType(OKChartDatabaseNames)).Length Then
+            If Not srv.ConnectionContext Is Nothing Then srv.ConnectionContext.Disconnect()
             Me.UseWaitCursor = False
             Return 0
         End If
 
         Dim updateServer As Server = Me.GetStructUpdateServer
         If updateServer Is Nothing Then
+            If Not srv.ConnectionContext Is Nothing Then srv.ConnectionContext.Disconnect()
             Me.UseWaitCursor = False
             Return -3
         End If
@@ -385,7 +387,7 @@ RollBack_Connection:
                         '현재스크립트를 존재하는 개체를 생성하거나 존재하지않는 개체를 삭제하는 등 스키마 구조에 영향을 주지 않는다면 현재오류는 무시하고 다음 스크립트 수행.
                         'OKAdmin:6505 - There is already an object named 'ECR_DATA' in the database.
                     Catch ex2 As Exception
-                        Throw New Exception(ex2.InnerException.Message)
+                        Throw New Exception(If(ex2.InnerException Is Nothing, ex2.Message, ex2.InnerException.Message))
                     Finally
                         Me.Activate()
                     End Try
