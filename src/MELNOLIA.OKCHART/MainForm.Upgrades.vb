@@ -138,6 +138,10 @@ Partial Public Class MainForm
                                         Return -1
                                     End If
                                 Catch ex As Exception
+                                    MessageBox.Show("데이터베이스 수가파일 교체가 실패하였습니다. 이유: " + ex.Message, _
+                                           "데이터베이스 수가업데이트", _
+                                           MessageBoxButtons.OK, MessageBoxIcon.Information, _
+                                           MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
                                     Return -1
                                 End Try
                             Else
