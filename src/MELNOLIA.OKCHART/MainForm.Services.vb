@@ -19,25 +19,80 @@ Partial Public Class MainForm
         Try
             ' Names are compared lowercased, so a differently cased instance name still matches.
             ' If no such service exists, the method returns with the buttons unchanged.
-            Dim theService As ServiceController = (From s As ServiceController In ServiceController.GetServices()
+            Dim allServices As ServiceController() = ServiceController.GetServices()
+            Dim theService As ServiceController = (From s As ServiceController In allServices
                                                    Where s.ServiceName.ToLower() = serviceName.ToLower()
                                                    Select s).FirstOrDefault()
+            For Each s As ServiceController In allServices
+                s.Dispose()
+            Next
 
             If theService Is Nothing Then
                 Exit Sub
             End If
 
-            Dim oServiceContoller As New ServiceController(serviceName)
+            Using oServiceContoller As New ServiceController(serviceName)
 
-            ' States other than these and Running, such as Paused, leave the buttons as they are.
-            If oServiceContoller.Status.Equals(ServiceControllerStatus.Stopped) _
-                Or oServiceContoller.Status.Equals(ServiceControllerStatus.StopPending) Then
+                ' States other than these and Running, such as Paused, leave the buttons as they are.
+                If oServiceContoller.Status.Equals(ServiceControllerStatus.Stopped) _
+                    Or oServiceContoller.Status.Equals(ServiceControllerStatus.StopPending) Then
 
-                oServiceContoller.Start()
+                    oServiceContoller.Start()
 
-                ' Refresh is needed because Status is cached on the controller. The loop ends only
-                ' when the service reports Running.
-                While Not (oServiceContoller.Status.Equals(ServiceControllerStatus.Running))
+                    ' Refresh is needed because Status is cached on the controller. The loop ends
+                    ' when the service reports Running or falls back to Stopped.
+                    Do
+                        oServiceContoller.Refresh()
+                    Loop Until oServiceContoller.Status.Equals(ServiceControllerStatus.Running) _
+                        OrElse oServiceContoller.Status.Equals(ServiceControllerStatus.Stopped)
+
+                    If oServiceContoller.Status.Equals(ServiceControllerStatus.Running) Then
+                        ' 시작 완료 표시
+                        uxServiceStartUB.Appearance.Image = My.Resources.play_off
+                        ' 시작 버튼 비활성화
+                        uxServiceStartUB.Enabled = False
+                        ' 종료 버튼 활성화
+                        uxServiceStopUB.Enabled = True
+                    Else
+                        ' 시작 대기 표시
+                        uxServiceStartUB.Appearance.Image = My.Resources.play_on
+                        ' 시작 버튼 활성화
+                        uxServiceStartUB.Enabled = True
+                        ' 종료 버튼 비활성화
+                        uxServiceStopUB.Enabled = False
+                    End If
+
+                ElseIf oServiceContoller.Status.Equals(ServiceControllerStatus.Running) Then
+                    ' The service is already running, so only the buttons are set and nothing is
+                    ' started.
+                    uxServiceStartUB.Appearance.Image = My.Resources.play_off
+                    uxServiceStartUB.Enabled = False
+                    uxServiceStopUB.Enabled = True
+                End If
+            End Using
+
+
+        Catch ex As Exception
+            ' The full exception text is shown and the method returns normally, so the caller
+            ' still closes its wait dialog.
+            MessageBox.Show("Service Start 오류 : " & ex.ToString(), "Service Start", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Unlike ServiceStart, there is no existence check or Try here, so controller errors reach the
+    ''' click handler.
+    ''' </summary>
+    Private Function ServiceStop(ByVal serviceName As String) As Boolean
+        Using oServiceContoller As New ServiceController(serviceName)
+
+            If oServiceContoller.Status.Equals(ServiceControllerStatus.Running) _
+                Or oServiceContoller.Status.Equals(ServiceControllerStatus.StartPending) Then
+
+                oServiceContoller.Stop()
+
+                ' As in ServiceStart, without Refresh the loop would never see the new Stopped state.
+                While Not (oServiceContoller.Status.Equals(ServiceControllerStatus.Stopped))
                     oServiceContoller.Refresh()
                 End While
 
@@ -57,47 +112,8 @@ Partial Public Class MainForm
                     uxServiceStopUB.Enabled = False
                 End If
 
-            ElseIf oServiceContoller.Status.Equals(ServiceControllerStatus.Running) Then
-                ' The service is already running, so only the buttons are set and nothing is
-                ' started.
-                uxServiceStartUB.Appearance.Image = My.Resources.play_off
-                uxServiceStartUB.Enabled = False
-                uxServiceStopUB.Enabled = True
-            End If
-
-
-        Catch ex As Exception
-            ' The full exception text is shown and the method returns normally, so the caller
-            ' still closes its wait dialog.
-            MessageBox.Show("Service Start 오류 : " & ex.ToString(), "Service Start", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Unlike ServiceStart, there is no existence check or Try here, so controller errors reach the
-    ''' click handler.
-    ''' </summary>
-    Private Function ServiceStop(ByVal serviceName As String) As Boolean
-        Dim oServiceContoller As New ServiceController(serviceName)
-
-        If oServiceContoller.Status.Equals(ServiceControllerStatus.Running) _
-            Or oServiceContoller.Status.Equals(ServiceControllerStatus.StartPending) Then
-
-            oServiceContoller.Stop()
-
-            ' As in ServiceStart, without Refresh the loop would never see the new Stopped state.
-            While Not (oServiceContoller.Status.Equals(ServiceControllerStatus.Stopped))
-                oServiceContoller.Refresh()
-            End While
-
-            If oServiceContoller.Status.Equals(ServiceControllerStatus.Running) Then
-                ' 시작 완료 표시
-                uxServiceStartUB.Appearance.Image = My.Resources.play_off
-                ' 시작 버튼 비활성화
-                uxServiceStartUB.Enabled = False
-                ' 종료 버튼 활성화
-                uxServiceStopUB.Enabled = True
-            Else
+            ElseIf oServiceContoller.Status.Equals(ServiceControllerStatus.Stopped) _
+                Or oServiceContoller.Status.Equals(ServiceControllerStatus.StopPending) Then
                 ' 시작 대기 표시
                 uxServiceStartUB.Appearance.Image = My.Resources.play_on
                 ' 시작 버튼 활성화
@@ -105,16 +121,7 @@ Partial Public Class MainForm
                 ' 종료 버튼 비활성화
                 uxServiceStopUB.Enabled = False
             End If
-
-        ElseIf oServiceContoller.Status.Equals(ServiceControllerStatus.Stopped) _
-            Or oServiceContoller.Status.Equals(ServiceControllerStatus.StopPending) Then
-            ' 시작 대기 표시
-            uxServiceStartUB.Appearance.Image = My.Resources.play_on
-            ' 시작 버튼 활성화
-            uxServiceStartUB.Enabled = True
-            ' 종료 버튼 비활성화
-            uxServiceStopUB.Enabled = False
-        End If
+        End Using
     End Function
 
     Private Sub uxServiceStartUB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxServiceStartUB.Click
@@ -129,8 +136,11 @@ Partial Public Class MainForm
     Private Sub uxServiceStopUB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxServiceStopUB.Click
         Dim pwt = New PleaseWaitUsingThread()
         pwt.ShowWaitDialogUsingThread("SQL엔진을 종료하고 있습니다. 잠시 기다려 주십시오.", 9, False, Integer.MaxValue)
-        ServiceStop("MSSQL$" & ServerInstanceName)
-        pwt.TerminateUsingThread()
+        Try
+            ServiceStop("MSSQL$" & ServerInstanceName)
+        Finally
+            pwt.TerminateUsingThread()
+        End Try
     End Sub
 
     Private Sub InitializeToolTipeInfo()
@@ -257,9 +267,10 @@ Partial Public Class MainForm
             ' A quick 2.5 s ping runs first. Only if it fails is the wait dialog shown for a
             ' second 16 s try. Ping errors, such as an unresolvable host, count as not alive, and
             ' a host that drops ICMP reads as down.
-            Dim ping As New Ping()
-            Dim result As PingReply = ping.Send(serverURL, 2500)
-            isAlive = (result.Status = IPStatus.Success)
+            Using ping As New Ping()
+                Dim result As PingReply = ping.Send(serverURL, 2500)
+                isAlive = (result.Status = IPStatus.Success)
+            End Using
         Catch ex As Exception
         End Try
 
@@ -269,9 +280,10 @@ Partial Public Class MainForm
             pwt.ShowWaitDialogUsingThread("업데이트 정보를 확인하고 있습니다.<br/>잠시만 기다려 주세요.", 9, False, Integer.MaxValue)
 
             Try
-                Dim ping As New Ping()
-                Dim result As PingReply = ping.Send(serverURL, 16000)
-                isAlive = (result.Status = IPStatus.Success)
+                Using ping As New Ping()
+                    Dim result As PingReply = ping.Send(serverURL, 16000)
+                    isAlive = (result.Status = IPStatus.Success)
+                End Using
             Catch ex As Exception
             End Try
 
@@ -287,6 +299,7 @@ Partial Public Class MainForm
     Private Sub AddDBLogs(ByVal srv As Server)
         If srv Is Nothing Then
             Me.Close()
+            Exit Sub
         End If
 
         Dim dbFilePathNameMdfDBLogs As String = Me.DBNameSupport.GetDBFilePathNameForMDF("DBLogs", Nothing)
