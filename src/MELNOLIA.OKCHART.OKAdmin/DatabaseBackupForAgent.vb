@@ -119,6 +119,7 @@ Public Class DatabaseBackupForAgent
                     ' Pooled connections are released after each operation rather than held open
                     ' for the whole run.
                     sqlServer.ConnectionContext.AutoDisconnectMode = Microsoft.SqlServer.Management.Common.AutoDisconnectMode.DisconnectIfPooled
+                    srvrConnection.Disconnect()
                     Result = sqlServer
                 End If
             Catch ex As Microsoft.SqlServer.Management.Common.ConnectionFailureException
@@ -274,9 +275,9 @@ Public Class DatabaseBackupForAgent
                 If Not IO.Directory.Exists(folderName) Then IO.Directory.CreateDirectory(folderName)
                 ' Copying is skipped when the second path equals the first. Otherwise the delete
                 ' on the next line would remove the only archive before it could be copied.
-                ' Object.Equals compares the two strings exactly, including letter case.
+                ' The two paths are compared ignoring letter case, as Windows does.
                 If IO.File.Exists(compressedFilePath) AndAlso _
-                    Not Object.Equals(compressedFilePath, anotherDestFile) Then
+                    Not String.Equals(compressedFilePath, anotherDestFile, StringComparison.OrdinalIgnoreCase) Then
                     If IO.File.Exists(anotherDestFile) Then IO.File.Delete(anotherDestFile)
                     IO.File.Copy(compressedFilePath, anotherDestFile, True)
                 End If
@@ -392,7 +393,7 @@ Public Class DatabaseBackupForAgent
                 Dim anotherDestFile As String = folderName & backupFileName & "." & strBackupFileExt
                 If Not IO.Directory.Exists(folderName) Then IO.Directory.CreateDirectory(folderName)
                 If IO.File.Exists(compressedFilePath) AndAlso _
-                    Not Object.Equals(compressedFilePath, anotherDestFile) Then
+                    Not String.Equals(compressedFilePath, anotherDestFile, StringComparison.OrdinalIgnoreCase) Then
                     If IO.File.Exists(anotherDestFile) Then IO.File.Delete(anotherDestFile)
                     IO.File.Copy(compressedFilePath, anotherDestFile, True)
                 End If
