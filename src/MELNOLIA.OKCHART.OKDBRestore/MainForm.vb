@@ -168,6 +168,10 @@ Public Class MainForm
 				Catch ex As Exception
 					Me.UseWaitCursor = False
 					MessageBox.Show("압축해제를 실패했습니다. 이유: " & ex.Message, "압축해제", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+					Me.uxProgressLabel.Text = ""
+					Me.uxProgressBar.Value = 0
+					Me.uxProgressBar.Visible = False
+					Me.uxProgressLabel.Visible = False
 					Exit Sub
 				Finally
 					RemoveHandler zp.OnZipProgress, AddressOf OnUnZipProgress
@@ -201,7 +205,6 @@ Public Class MainForm
 			Catch ex As ConnectionFailureException
 				Me.UseWaitCursor = False
 				MessageBox.Show(Me, "엔진이 실행되고 있는지 서버이름이 맞는지 확인 후 다시 시도하십시오." & vbCr & "이유: " & ex.Message, "DB Restore", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
-				Exit Sub
 			Catch ex As Exception
 				Me.UseWaitCursor = False
 				MessageBox.Show(Me, "DB Restore중 오류가 발생했습니다. 이유: " & ex.Message, "DB Restore", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
@@ -221,7 +224,7 @@ Public Class MainForm
 	''' databases.
 	''' </summary>
 	Private Sub RestoreAllDatabase(ByVal sourceFolderPath As String)
-		Dim sqlServer As Server
+		Dim sqlServer As Server = Nothing
 		Try
 			sqlServer = GetSQLServer()
 		Catch ex As ConnectionFailureException
@@ -235,31 +238,37 @@ Public Class MainForm
 		' Each enum name is both the target database name and the backup file name "<name>.bak" in
 		' the source folder.
 		Dim databaseNames As String() = [Enum].GetNames(GetType(OKChartDatabaseNames))
-		For Each databaseName As String In databaseNames
-			Try
-				Me.uxProgressLabel.Text = databaseName & " Restoring..."
-				' The restore blocks the UI thread, so the label is repainted here before each
-				' database starts.
-				Application.DoEvents()
-				Me.uxProgressLabel.Refresh()
-				' One bar is shared by unzip and every database, so it restarts from 0 each time.
-				Me.uxProgressBar.Value = 0
+		Try
+			For Each databaseName As String In databaseNames
+				Try
+					Me.uxProgressLabel.Text = databaseName & " Restoring..."
+					' The restore blocks the UI thread, so the label is repainted here before each
+					' database starts.
+					Application.DoEvents()
+					Me.uxProgressLabel.Refresh()
+					' One bar is shared by unzip and every database, so it restarts from 0 each time.
+					Me.uxProgressBar.Value = 0
 
-				' If the user declines, only this database is skipped and the loop goes on to the
-				' next one.
-				If sqlServer.GetActiveDBConnectionCount(databaseName) > 0 Then
-					If MessageBox.Show("'" & databaseName & "'는 사용중에 있습니다. 계속 진행하시겠습니까?", "데이터복구", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-						sqlServer.KillAllProcesses(databaseName)
+					' If the user declines, only this database is skipped and the loop goes on to the
+					' next one.
+					If sqlServer.GetActiveDBConnectionCount(databaseName) > 0 Then
+						If MessageBox.Show("'" & databaseName & "'는 사용중에 있습니다. 계속 진행하시겠습니까?", "데이터복구", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
+							sqlServer.KillAllProcesses(databaseName)
+							RestoreADatabase(sqlServer, sourceFolderPath, databaseName)
+						End If
+					Else
 						RestoreADatabase(sqlServer, sourceFolderPath, databaseName)
 					End If
-				Else
-					RestoreADatabase(sqlServer, sourceFolderPath, databaseName)
-				End If
 
-			Catch ex As Exception
-				Throw New Exception(ex.Message)
-			End Try
-		Next databaseName
+				Catch ex As Exception
+					Throw New Exception(ex.Message)
+				End Try
+			Next databaseName
+		Finally
+			If sqlServer IsNot Nothing Then
+				sqlServer.ConnectionContext.Disconnect()
+			End If
+		End Try
 	End Sub
 
 
@@ -290,7 +299,7 @@ Public Class MainForm
 			End If
 
 		Catch ex As Exception
-			Throw New Exception(ex.InnerException.Message)
+			Throw New Exception(If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ex.Message))
 		Finally
 			' Runs even when no .bak file was found; removing a handler that was never added has
 			' no effect.
