@@ -16,17 +16,18 @@ Public Class BlackNewCustomerCommand
     ''' </summary>
     Public Function BlackNewCustomerShowDialog(Optional ByVal Prm_Parent As System.Windows.Forms.Form = Nothing) As Integer
         Try
-            Dim f As New BlackNewCustomerForm
-            If Prm_Parent Is Nothing Then
-                f.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-            Else
-                f.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-            End If
-            If f.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                BlackNewCustomerShowDialog = 1
-            Else
-                BlackNewCustomerShowDialog = 0
-            End If
+            Using f As New BlackNewCustomerForm
+                If Prm_Parent Is Nothing Then
+                    f.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+                Else
+                    f.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+                End If
+                If f.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                    BlackNewCustomerShowDialog = 1
+                Else
+                    BlackNewCustomerShowDialog = 0
+                End If
+            End Using
         Catch ex As Exception
             BlackNewCustomerShowDialog = -1
         End Try
