@@ -49,6 +49,7 @@ Friend Class CATControl
 
     Friend Function SendCATAmt(ByVal Prm_면세금액 As Integer, ByVal Prm_과세금액 As Integer) As Integer
 
+        Dim frmtmp As ShadowForm = Nothing
         Try
 
             Dim SvcInfo = New OBROTRA.OKChart.Tool.UserSetting.VB6OKChartUserSetting
@@ -58,7 +59,7 @@ Friend Class CATControl
 
 
             CATSerialPort(Prm_portNum, Ptrm_baudrate)
-            Dim frmtmp As New ShadowForm
+            frmtmp = New ShadowForm
             CATAsyncOpen(frmtmp.Handle)
             Dim buf As String = ""
             Dim m_과세금액 As Integer = Nothing
@@ -113,6 +114,7 @@ Friend Class CATControl
         Finally
             ' Runs on both the 0 and the -1 path, so the port is closed after every call.
             CATAsyncClose()
+            If frmtmp IsNot Nothing Then frmtmp.Dispose()
         End Try
 
     End Function
