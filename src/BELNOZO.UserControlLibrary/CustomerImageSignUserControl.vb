@@ -114,8 +114,8 @@ Public Class CustomerImageSignUserControl
         m_KSNETForm = New KSNETForm
         AddHandler m_KSNETForm.btnDCompletion, AddressOf KSNETCompletion
 
-        ' Sized from the control, not the PictureBox. StretchImage fits it to the box.
-        Drawbitmap = New Bitmap(Width, Height) 'Bitmap을 클래스 차원에서 정의, 크기지정 
+        ' Sized from the PictureBox, so it matches the box's mouse coordinates.
+        Drawbitmap = New Bitmap(PictureBox.Width, PictureBox.Height) 'Bitmap을 클래스 차원에서 정의, 크기지정 
         Drawbitmap.MakeTransparent(Color.Transparent)
         Drawgraphics = Graphics.FromImage(Drawbitmap) 'Graphics 클래스의 변수 생성 
         PictureBox.Image = Drawbitmap
@@ -171,6 +171,7 @@ Public Class CustomerImageSignUserControl
                     Else
                         OKChartCustomMsgBox.OKChartMsgBox("사인패드 COM 포트 설정에 문제가 있습니다.<br/> 설정을 확인하십시오.", MsgBoxStyle.Exclamation, "OKChart", OKChartCustomMsgBox.NoticeLevel.Warning)
                     End If
+                    m_SMTForm.Dispose()
                 End If
 
             Case Else
@@ -265,19 +266,26 @@ Public Class CustomerImageSignUserControl
     ''' </summary>
     Private Sub KSNETCompletion()
         Dim sfileStream As New System.IO.FileStream(My.Application.Info.DirectoryPath + "\sign.bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
-        Dim bmpImage As Bitmap = New Bitmap(Image.FromStream(sfileStream))
+        Try
+            Dim bmpImage As Bitmap
+            Using srcImage As Image = Image.FromStream(sfileStream)
+                bmpImage = New Bitmap(srcImage)
+            End Using
 
-        Dim msImage As IO.MemoryStream = New IO.MemoryStream()
-        Dim cRgb As Color = System.Drawing.Color.White
+            Dim msImage As IO.MemoryStream = New IO.MemoryStream()
+            Dim cRgb As Color = System.Drawing.Color.White
 
-        bmpImage.MakeTransparent(cRgb)
-        bmpImage.Save(msImage, System.Drawing.Imaging.ImageFormat.Png)
-        PictureBox.Image = Image.FromStream(msImage)
-        SaveData()
+            bmpImage.MakeTransparent(cRgb)
+            bmpImage.Save(msImage, System.Drawing.Imaging.ImageFormat.Png)
+            msImage.Position = 0
+            PictureBox.Image = Image.FromStream(msImage)
+            SaveData()
 
-        m_KSNETForm.ClosetPort()
-        m_KSNETForm.Close()
-        sfileStream.Close()
+            m_KSNETForm.ClosetPort()
+            m_KSNETForm.Close()
+        Finally
+            sfileStream.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -293,6 +301,7 @@ Public Class CustomerImageSignUserControl
 
             bmpImage.MakeTransparent(cRgb)
             bmpImage.Save(msImage, System.Drawing.Imaging.ImageFormat.Png)
+            msImage.Position = 0
             PictureBox.Image = Image.FromStream(msImage)
 
         Catch ex As Exception
