@@ -70,7 +70,7 @@ Public Class DictionaryDBControl
                         RetDs.Tables(0).Rows.Add(NewDR)
                         Seq = Seq + 1
                     Next
-                    Dao.SaveDictionaray(RetDs)
+                    If Not Dao.SaveDictionaray(RetDs) Then Return False
                 End If
             End If
             Return True
@@ -104,7 +104,7 @@ Public Class DictionaryDBControl
             NewDR("Seq") = RetDs.Tables(0).Rows.Count
             NewDR("Visible") = 1
             RetDs.Tables(0).Rows.Add(NewDR)
-            Dao.SaveDictionaray(RetDs)
+            If Not Dao.SaveDictionaray(RetDs) Then Return False
 
             Return True
         Catch ex As Exception
