@@ -90,7 +90,7 @@ Public Class DictionaryMasterUserControl
             ugrdDictionary.SetDataBinding(m_dsResult.Tables(0), "", True)
             Return result
         Catch ex As Exception
-            Return result
+            Return False
         End Try
 
     End Function
@@ -210,6 +210,7 @@ Public Class DictionaryMasterUserControl
             End If
 
         Catch ex As Exception
+            OKChartCustomMsgBox.OKChartMsgBox(ex.ToString(), MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "OKChart", OKChartCustomMsgBox.NoticeLevel.Normal)
         End Try
     End Sub
 
