@@ -147,7 +147,7 @@ Public Class EnviromentIOUserControl
                 Call DAO.SaveEnvironmentIO(m_dsResult)
             End If
         Catch ex As Exception
-
+            OKChartMsgBox(ex.ToString, MsgBoxStyle.Information, "OKChart", NoticeLevel.Level0)
         End Try
     End Sub
 
