@@ -78,21 +78,22 @@ Public Class GenDrugAmountCommand
     Public Function SelectGenDrugAmount(Optional ByVal Prm_LeftPos As Integer = -1, Optional ByVal Prm_TopPos As Integer = -1) As Boolean
 
         Try
-            Dim f As GenDrugAmountForm = New GenDrugAmountForm(Me, GenDrugAmountForm.ENUM_FORMTYPE.SELECTMODE)
-            ' Prm_TopPos is ignored whenever Prm_LeftPos is -1, and the dialog is centred instead.
-            If Prm_LeftPos = -1 Then
-                f.StartPosition = FormStartPosition.CenterScreen
-            Else
-                f.Location = New System.Drawing.Point(Prm_LeftPos, Prm_TopPos)
-            End If
+            Using f As GenDrugAmountForm = New GenDrugAmountForm(Me, GenDrugAmountForm.ENUM_FORMTYPE.SELECTMODE)
+                ' Prm_TopPos is ignored whenever Prm_LeftPos is -1, and the dialog is centred instead.
+                If Prm_LeftPos = -1 Then
+                    f.StartPosition = FormStartPosition.CenterScreen
+                Else
+                    f.Location = New System.Drawing.Point(Prm_LeftPos, Prm_TopPos)
+                End If
 
-            ' Only a Yes result counts as a selection. Closing the dialog any other way returns
-            ' False.
-            If (f.ShowDialog() = System.Windows.Forms.DialogResult.Yes) Then
-                Return True
-            Else
-                Return False
-            End If
+                ' Only a Yes result counts as a selection. Closing the dialog any other way returns
+                ' False.
+                If (f.ShowDialog() = System.Windows.Forms.DialogResult.Yes) Then
+                    Return True
+                Else
+                    Return False
+                End If
+            End Using
 
         Catch ex As Exception
 
@@ -227,9 +228,10 @@ Public Class GenDrugAmountCommand
 
         Try
 
-            Dim dform As New GenDrugAmountForm(Me, GenDrugAmountForm.ENUM_FORMTYPE.MANAGERMODE)
-            dform.StartPosition = FormStartPosition.CenterScreen
-            dform.ShowDialog()
+            Using dform As New GenDrugAmountForm(Me, GenDrugAmountForm.ENUM_FORMTYPE.MANAGERMODE)
+                dform.StartPosition = FormStartPosition.CenterScreen
+                dform.ShowDialog()
+            End Using
 
             Return True
 
