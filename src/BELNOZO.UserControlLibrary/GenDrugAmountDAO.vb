@@ -136,9 +136,10 @@ Public Class GenDrugAmountDAO
             NewRow.Item("DAYTU") = Prm_VO.DAYTU
             NewRow.Item("TxCount") = Prm_VO.TxCount
             NewRow.Item("PakSu") = Prm_VO.PakSu
-            ' Appends at the end: 4 rows with disporder give 4 + 1 = 5. Rows with a null disporder
-            ' are not counted.
-            NewRow.Item("disporder") = GenDrugAmountDS.Tables(0).Compute("COUNT(disporder) + 1", "")
+            ' Appends at the end: one above the largest disporder, or 1 when no row has a disporder.
+            ' Rows with a null disporder are ignored.
+            Dim lastOrder As Object = GenDrugAmountDS.Tables(0).Compute("MAX(disporder)", "")
+            NewRow.Item("disporder") = If(IsDBNull(lastOrder), 0, CInt(lastOrder)) + 1
             GenDrugAmountDS.Tables(0).Rows.Add(NewRow)
 
             Return SaveGenDrugamountDS(GenDrugAmountDS)

@@ -43,7 +43,7 @@ Public Class GenDrugAmountTests
 
         _command.TxCount = 5 : _command.PakSu = 15
         Assert.Contains("등록이 완료", Answering(Sub() Assert.True(_command.AppendGenDrugAmount())))
-        Assert.Equal("a1/1.5/3/10/30/0,b1/2/2/15/30/1,/1.5/3/5/15/3", Presets())
+        Assert.Equal("a1/1.5/3/10/30/0,b1/2/2/15/30/1,/1.5/3/5/15/2", Presets())
     End Sub
 
     <Fact>
