@@ -115,7 +115,7 @@ Friend Class GenDrugAmountForm
     Private Sub GenDrugAmountUserControl_btnDSelect(ByVal sender As Object, ByVal e As System.EventArgs) Handles GenDrugAmountUserControl.btnDSelect
         Try
             ' All six values reach the caller's command before DialogResult becomes Yes. If
-            ' reading the preset throws, the exception is swallowed and the dialog stays open.
+            ' reading the preset throws, the message is shown and the dialog stays open.
             Dim VO As GenDrugAmountVO = GenDrugAmountUserControl.GetGenDrugAmountVO()
             m_Commd.KeySign = VO.KeySign
             m_Commd.ChupSu = VO.ChupSu
@@ -128,7 +128,7 @@ Friend Class GenDrugAmountForm
             Me.DialogResult = Windows.Forms.DialogResult.Yes
             Me.Close()
         Catch ex As Exception
-
+            Windows.Forms.MessageBox.Show(ex.Message, Me.Text)
         End Try
     End Sub
 
