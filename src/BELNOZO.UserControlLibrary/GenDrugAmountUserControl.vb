@@ -295,14 +295,24 @@ Friend Class GenDrugAmountUserControl
                 ugrdGenDrug.ActiveRow.Delete(False)
                 ugrdGenDrug.UpdateData()
 
+                For Each rowCnt As UltraGridRow In ugrdGenDrug.Rows
+
+                    rowCnt.Cells("disporder").Value = rowCnt.Index
+
+                Next
+
+                ugrdGenDrug.UpdateData()
+
                 ' Deleting saves the whole data set at once, so pending additions and edits are
                 ' written too.
-                m_DAO.SaveGenDrugamountDS(m_dsResult)
+                If Not m_DAO.SaveGenDrugamountDS(m_dsResult) Then
+                    OKChartMsgBox("삭제 내역을 저장하지 못했습니다.", MsgBoxStyle.Information, "OKChart", NoticeLevel.Normal)
+                End If
 
             End If
 
         Catch ex As Exception
-
+            OKChartMsgBox(ex.ToString, MsgBoxStyle.Information, "OKChart", NoticeLevel.Normal)
         End Try
 
     End Sub
@@ -329,9 +339,9 @@ Friend Class GenDrugAmountUserControl
 
             Dim row As DataRow = m_dsResult.Tables(0).NewRow
 
-            ' COUNT skips null disporder values, so with three ordered rows the new row gets 4.
+            ' COUNT skips null disporder values, so with three ordered rows the new row gets 3.
             ' The up and down buttons later renumber every row from 0.
-            row("disporder") = m_dsResult.Tables(0).Compute("COUNT(disporder) + 1", "")
+            row("disporder") = m_dsResult.Tables(0).Compute("COUNT(disporder)", "")
             row("ChupSu") = 0
             row("Weight") = 0
             row("DAYTU") = 0

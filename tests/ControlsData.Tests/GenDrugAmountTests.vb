@@ -78,7 +78,7 @@ Public Class GenDrugAmountTests
         Assert.Equal(21.0F, CSng(grid.Rows(2).Cells("PakSu").Value))
 
         Assert.Contains("항목을 저장했습니다", Click(manager, "btn저장_Click"))
-        Assert.Equal("a1/1.5/3/10/30/0,b1/2/2/15/30/1,c1/2/3/7/21/3", Presets())
+        Assert.Equal("a1/1.5/3/10/30/0,b1/2/2/15/30/1,c1/2/3/7/21/2", Presets())
         form.Close()
     End Sub
 End Class
