@@ -58,7 +58,7 @@ Friend Class GrpMsgDAO
         SQLString.Append(" SELECT * FROM GrpMsgMst ")
         ' Prm_Catalog must not be Nothing. An empty string limits the result to '모두' groups.
         If Prm_Catalog.Length > 0 Then
-            SQLString.Append(" WHERE Catalog = @Catalog OR Catalog ='모두' ")
+            SQLString.Append(" WHERE (Catalog = @Catalog OR Catalog ='모두') ")
             SelectCommand.Parameters.AddWithValue("@Catalog", Prm_Catalog)
         Else
             SQLString.Append(" WHERE Catalog ='모두'")
