@@ -57,6 +57,10 @@ Public Class GrpMsgUserControl
             ddbtnMsg.PopupItemKey = "PopupMenuTool"
             ddbtnMsg.PopupItemProvider = ToolbarsManager
         Catch ex As Exception
+            If m_common IsNot Nothing Then
+                m_common.WriteLog(Format(Now.Date, "yyyy-MM-dd") & "GrpMst.txt", "LoadInformation ex : " & ex.ToString)
+            End If
+            OKChartMsgBox(ex.ToString, MsgBoxStyle.Information, "OKChart", NoticeLevel.Normal)
         End Try
     End Sub
 
@@ -88,6 +92,7 @@ Public Class GrpMsgUserControl
     End Function
 
     Public Function SetGroupMessage(ByVal Prm_CustomerPK As Integer) As Boolean
+        m_PhoneNumber = "없음"
         m_CustomerPK = Prm_CustomerPK
         Return SettingPatient(Prm_CustomerPK)
     End Function
@@ -96,7 +101,7 @@ Public Class GrpMsgUserControl
             If Prm_CustomerPK > 0 Then
                 m_dsCustomer = m_DAO.CustomerDS(Prm_CustomerPK)
                 ' "없음" means the caller gave no number, so only then is the record's cell number
-                ' used. The one-argument overload keeps whatever number the previous call left.
+                ' used. The one-argument overload gives no number, so the record's number is used.
                 If m_PhoneNumber = "없음" Then
                     m_PhoneNumber = m_dsCustomer.Tables(0).Rows(0).Item("cell")
                 End If
@@ -187,8 +192,9 @@ Public Class GrpMsgUserControl
         Try
             Select Case e.Tool.Key
                 Case "환경설정"
-                    Dim form As New GrpMsgEnvironmentForm
-                    form.ShowDialog()
+                    Using form As New GrpMsgEnvironmentForm
+                        form.ShowDialog()
+                    End Using
                     ' Clearing first lets LoadInformation add the popup and bundle tools again
                     ' under the same keys, picking up bundles changed in the form.
                     ToolbarsManager.Tools.Clear()

@@ -17,10 +17,11 @@ Public Class GroupMessageTests
         _cf = New OBROTRA.DBConnection.DBConnectionFactory(standIns.Sql.ConnectionString("MasterDB"))
     End Sub
 
-    ''' <summary>The button loaded for the patient; chooses the bundle from its menu and answers what it asks.</summary>
-    Private Function Send(ByVal customerPK As Integer, ByVal bundle As String, ByVal answer As DialogResult) As String()
+    ''' <summary>The button loaded for the patient (after <paramref name="prepare"/>, if given); chooses the bundle from its menu and answers what it asks.</summary>
+    Private Function Send(ByVal customerPK As Integer, ByVal bundle As String, ByVal answer As DialogResult, Optional ByVal prepare As Action(Of GrpMsgUserControl) = Nothing) As String()
         Dim button As New GrpMsgUserControl With {.FullConnectionFactory = _cf}
         button.LoadInformation()
+        If prepare IsNot Nothing Then prepare(button)
         button.SetGroupMessage(customerPK)
         Dim toolbars = CType(button.GetType().GetProperty("ToolbarsManager", Flags).GetValue(button), UltraToolbarsManager)
         Dim tool = CType(toolbars.Tools.Find(Function(t) t.Key = "PopupMenuTool"), PopupMenuTool).Tools.Find(Function(t) t.Key = bundle)
@@ -64,6 +65,10 @@ Public Class GroupMessageTests
     Public Sub NumberThatIsNotMobileIsRefused()
         Assert.Empty(Send(3, "예약안내", DialogResult.OK))
         Assert.Contains("휴대폰번호 오류", _dialogs.Texts.Single())
+
+        ' The number given for the patient before is not kept for this one.
+        Assert.Empty(Send(3, "예약안내", DialogResult.OK, Sub(b) b.SetGroupMessage(1, "01012345678")))
+        Assert.Contains("휴대폰번호 오류", _dialogs.Texts.Last())
     End Sub
 
     ''' <summary>Shows the form (its Load runs), answering what it asks.</summary>
