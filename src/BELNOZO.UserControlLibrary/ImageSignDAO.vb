@@ -100,8 +100,8 @@ Friend Class ImageSignDAO
             Return New DBUpdateHelper().SaveDS2DB(ds, m_amPersonInfoAgreement, "tPERSONINFOAGREEMENT", errmsg)
         Catch ex As Exception
             ' Every exception ends here, whether from the database or the data, and the message
-            ' shown is always the same.
-            OKChartCustomMsgBox.OKChartMsgBox("OKChart DB 연결이 실패했습니다.", MsgBoxStyle.Information, "OKChart", OKChartCustomMsgBox.NoticeLevel.Minor)
+            ' shown includes the exception's own text.
+            OKChartCustomMsgBox.OKChartMsgBox("OKChart DB 연결이 실패했습니다." & vbCrLf & ex.Message, MsgBoxStyle.Information, "OKChart", OKChartCustomMsgBox.NoticeLevel.Minor)
             Return False
         End Try
     End Function
