@@ -313,6 +313,7 @@ Public Class ImageSignUserControl
         Try
             If G_OKChartCF Is Nothing Then
                 OKChartCustomMsgBox.OKChartMsgBox("DB연결에 문제가 있습니다. 확인해 주십시오.", MsgBoxStyle.Exclamation, "OKChart", OKChartCustomMsgBox.NoticeLevel.Warninig)
+                Exit Sub
             End If
 
             ' Raised before any property is read into the parameters, so a handler can still fill
@@ -489,6 +490,7 @@ Public Class ImageSignUserControl
         Try
             If G_OKChartCF Is Nothing Then
                 OKChartCustomMsgBox.OKChartMsgBox("DB연결에 문제가 있습니다. 확인해 주십시오.", MsgBoxStyle.Exclamation, "OKChart", OKChartCustomMsgBox.NoticeLevel.Warninig)
+                Return False
             End If
 
 
@@ -579,7 +581,7 @@ Public Class ImageSignUserControl
     ''' </summary>
     Private Sub ImageSignUserControl_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
 
-        m_KSNETForm.Dispose()
+        If m_KSNETForm IsNot Nothing Then m_KSNETForm.Dispose()
 
     End Sub
 End Class
