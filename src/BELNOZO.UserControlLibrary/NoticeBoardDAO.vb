@@ -70,9 +70,10 @@ Friend Class NoticeBoardDAO
             database.ExecNonQuery(SqlCommand)
 
         Catch ex As Exception
-            ' Failures only show a message box and are not rethrown, so the caller cannot tell the
+            ' Failures show a message box and are rethrown, so the caller can tell the
             ' save failed.
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 

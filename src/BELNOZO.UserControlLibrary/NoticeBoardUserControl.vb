@@ -75,8 +75,12 @@ Public Class NoticeBoardUserControl
     End Sub
 
     Private Sub btn저장_Click(sender As Object, e As EventArgs) Handles btn저장.Click
-        dao.SaveMemo(txt공지사항.Text)
-        OBROTRA.OKChart.Tool.OKChartCustomMsgBox.OKChartMsgBox("저장 완료했습니다.", MsgBoxStyle.Information, "OKChart", OBROTRA.OKChart.Tool.OKChartCustomMsgBox.NoticeLevel.Normal)
+        Try
+            dao.SaveMemo(txt공지사항.Text)
+            OBROTRA.OKChart.Tool.OKChartCustomMsgBox.OKChartMsgBox("저장 완료했습니다.", MsgBoxStyle.Information, "OKChart", OBROTRA.OKChart.Tool.OKChartCustomMsgBox.NoticeLevel.Normal)
+        Catch ex As Exception
+            ' SaveMemo has already shown why the save failed.
+        End Try
     End Sub
 
     Private Sub btn새로고침_Click(sender As Object, e As EventArgs) Handles btn새로고침.Click
