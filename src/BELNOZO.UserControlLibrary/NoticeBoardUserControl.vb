@@ -24,6 +24,12 @@ Public Class NoticeBoardUserControl
 
                 TableLayout.Controls.Add(txt공지사항, 0, 0)
                 TableLayout.Controls.Add(Panel1, 1, 0)
+                If btn저장.Parent IsNot Panel1 Then
+                    Panel1.Controls.Add(btn저장)
+                    Panel1.Controls.Add(btn새로고침)
+                    btn저장.Location = m_저장위치
+                    btn새로고침.Location = m_새로고침위치
+                End If
 
             Else
                 ' False stacks them. The memo spans all three top columns, and the buttons go
@@ -44,6 +50,10 @@ Public Class NoticeBoardUserControl
 
                 TableLayout.Controls.Add(txt공지사항, 0, 0)
                 TableLayout.SetColumnSpan(txt공지사항, 3)
+                If btn저장.Parent Is Panel1 Then
+                    m_저장위치 = btn저장.Location
+                    m_새로고침위치 = btn새로고침.Location
+                End If
                 TableLayout.Controls.Add(btn저장, 1, 1)
                 TableLayout.Controls.Add(btn새로고침, 2, 1)
 
@@ -56,6 +66,8 @@ Public Class NoticeBoardUserControl
     ''' until this is set.
     ''' </summary>
     Private m_옆으로배치 As Boolean = True
+    Private m_저장위치 As Point
+    Private m_새로고침위치 As Point
     Public WriteOnly Property FullConnectionFactory As OBROTRA.DBConnection.DBConnectionFactory
         Set(ByVal value As OBROTRA.DBConnection.DBConnectionFactory)
             ' G_OKChartCF is shared state that GrpMsgDAO reads in its constructor, so set this

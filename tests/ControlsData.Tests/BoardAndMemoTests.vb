@@ -38,6 +38,8 @@ Public Class BoardAndMemoTests
         board.옆으로배치 = False
         Dim layout = Field(Of TableLayoutPanel)(board, "TableLayout")
         Assert.Equal(New TableLayoutPanelCellPosition(2, 1), layout.GetCellPosition(Field(Of Control)(board, "btn새로고침")))
+        board.옆으로배치 = True
+        Assert.Same(Field(Of Control)(board, "Panel1"), Field(Of Control)(board, "btn새로고침").Parent)
     End Sub
 
     <Fact>
