@@ -14,13 +14,14 @@ Public Class OtherPeopleAccountInfoCommand
     ''' </summary>
     Public Function OtherPeopleAccountInfoShowDialog(ByVal Prm_CustomPK As Integer) As Integer
         Try
-            Dim m_frm As New OtherPeopleAccountInfoForm
-            m_frm.p_CustomerPK = Prm_CustomPK
-            If m_frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Return 1
-            Else
-                Return 0
-            End If
+            Using m_frm As New OtherPeopleAccountInfoForm
+                m_frm.p_CustomerPK = Prm_CustomPK
+                If m_frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    Return 1
+                Else
+                    Return 0
+                End If
+            End Using
         Catch ex As Exception
             Return -1
         End Try
