@@ -11,8 +11,9 @@ Public Class ReservationPrintCommand
     ''' day and time strings are passed through unchanged.
     ''' </summary>
     Public Function ReservationPrintShowDialog(ByVal Prm_Name As String, ByVal Prm_Day As String, ByVal Prm_Time As String) As DialogResult
-        Dim f As New ReservationPrintForm(Prm_Name, Prm_Day, Prm_Time)
-        Return f.ShowDialog
+        Using f As New ReservationPrintForm(Prm_Name, Prm_Day, Prm_Time)
+            Return f.ShowDialog
+        End Using
 
     End Function
 
