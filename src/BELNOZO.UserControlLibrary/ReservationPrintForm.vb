@@ -17,28 +17,32 @@ Friend Class ReservationPrintForm
 
         Dim F_KSNET As New FormKSNETPrinter()
 
-        KSNETPrinter.KSNETPrinter_Init(F_KSNET.AxKSNetPrinter)
-        F_KSNET.AxKSNetPrinter.PrintString("예 약 확 인", 2)
-        KSNETPrinter.KSNETPrinter_PrintLine(F_KSNET.AxKSNetPrinter)
-        F_KSNET.AxKSNetPrinter.PrintString(Func환자예약문자열(), 2)
-
-        '================================== 첫번째 인자는 출력할 문자열, 두번째 인자는 Size로 Small(1), Big(2) 2종류만 지원한다
-        If Me.cbk추가문구출력여부.Checked = True Then
-            F_KSNET.AxKSNetPrinter.PrintString(Me.txt추가문구.Text, 1)
+        Try
+            KSNETPrinter.KSNETPrinter_Init(F_KSNET.AxKSNetPrinter)
+            F_KSNET.AxKSNetPrinter.PrintString("예 약 확 인", 2)
             KSNETPrinter.KSNETPrinter_PrintLine(F_KSNET.AxKSNetPrinter)
-        End If
+            F_KSNET.AxKSNetPrinter.PrintString(Func환자예약문자열(), 2)
 
-        If Me.cbk한의원출력여부.Checked = True Then
-            ' Func한의원정보문자열 ends without a newline, so one is added before the feed and cut.
-            F_KSNET.AxKSNetPrinter.PrintString(Func한의원정보문자열() & vbNewLine, 1)
-        End If
+            '================================== 첫번째 인자는 출력할 문자열, 두번째 인자는 Size로 Small(1), Big(2) 2종류만 지원한다
+            If Me.cbk추가문구출력여부.Checked = True Then
+                F_KSNET.AxKSNetPrinter.PrintString(Me.txt추가문구.Text, 1)
+                KSNETPrinter.KSNETPrinter_PrintLine(F_KSNET.AxKSNetPrinter)
+            End If
 
-        '================================== 두 줄 LineFeed 한 후 Cutting 명령어
-        F_KSNET.AxKSNetPrinter.LineFeed(2)
-        '================================== 종이 Cutting
-        F_KSNET.AxKSNetPrinter.CutPaper()
-        '================================== Printer Port 닫기
-        F_KSNET.AxKSNetPrinter.ClosePort()
+            If Me.cbk한의원출력여부.Checked = True Then
+                ' Func한의원정보문자열 ends without a newline, so one is added before the feed and cut.
+                F_KSNET.AxKSNetPrinter.PrintString(Func한의원정보문자열() & vbNewLine, 1)
+            End If
+
+            '================================== 두 줄 LineFeed 한 후 Cutting 명령어
+            F_KSNET.AxKSNetPrinter.LineFeed(2)
+            '================================== 종이 Cutting
+            F_KSNET.AxKSNetPrinter.CutPaper()
+        Finally
+            '================================== Printer Port 닫기
+            F_KSNET.AxKSNetPrinter.ClosePort()
+            F_KSNET.Dispose()
+        End Try
         '================================== 출력하였습니다 메시지
         KSNETPrinter.KSNETPrinter_ShowMsg()
 
@@ -83,6 +87,11 @@ Friend Class ReservationPrintForm
         If IntTarget = 1 Then CustomPrintDocument.P용지출력너비 = "150mm"
 
         CustomPrintDocument.Print2POSPrinter(strFuc)
+
+        fnt10.Dispose()
+        fnt11.Dispose()
+        fnt12.Dispose()
+        fnt13.Dispose()
 
     End Sub
 
