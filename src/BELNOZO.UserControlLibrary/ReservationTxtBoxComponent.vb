@@ -27,6 +27,7 @@ Public Class ReservationTxtBoxComponent
             'tooltipManagerの設定
             ToolTipManager.SetUltraToolTip(Me, toolInfo)
 
+            P_ResKey = 0
             Dim rtnDs As DataSet = ReservationTxtBoxDAO.GetInstance().ReservationDS(Prm_CustomerPK)
             Dim rtnTxt As String = ""
 
@@ -38,7 +39,7 @@ Public Class ReservationTxtBoxComponent
                 Else
                     rtnTxt += "/" + Format(CDate(row.Item("Res_Date")), "MM-dd ddd").Replace(Space(1), "")
                 End If
-                ' Ends holding the key of the last, latest row; unchanged when there are no
+                ' Ends holding the key of the last, latest row; 0 when there are no
                 ' rows.
                 P_ResKey = row.Item("Res_Key")
             Next

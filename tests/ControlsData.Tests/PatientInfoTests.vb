@@ -104,5 +104,6 @@ Public Class PatientInfoTests
         Assert.Equal("오늘/" & Format(Today.AddDays(3), "MM-dd ddd").Replace(" ", ""), box.Text)
         box.SetCustomerPK(_pk(1))
         Assert.Equal("", box.Text)
+        Assert.Equal(0, box.P_ResKey)
     End Sub
 End Class
