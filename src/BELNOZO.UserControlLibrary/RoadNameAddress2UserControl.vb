@@ -98,11 +98,12 @@ Public Class RoadNameAddress2UserControl
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub btn검색_Click(sender As Object, e As EventArgs) Handles btn검색.Click
+        Dim tmpWebService As ZipCodeServiceBridge = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
 
             If txt검색.Text.Length > 0 Then
-                Dim tmpWebService = New ZipCodeServiceBridge
+                tmpWebService = New ZipCodeServiceBridge
                 Dim rtnDS As DataSet
                 Dim cboitem As String = ""
                 Dim count As Integer
@@ -121,12 +122,10 @@ Public Class RoadNameAddress2UserControl
                 If count > 1000 Then
                     OKChartCustomMsgBox.OKChartMsgBox("검색결과가 1000개가 넘습니다.<br/> 해당 지역을 선택하시거나 건물번호 또는 지번을 입력해 주십시오.", MsgBoxStyle.Information, "OKChart", OKChartCustomMsgBox.NoticeLevel.INFORMATION)
                     txt검색.Select()
-                    tmpWebService.Dispose()
                     Exit Sub
                 ElseIf count = 0 Then
                     OKChartCustomMsgBox.OKChartMsgBox("검색결과가 없습니다.(0)", MsgBoxStyle.Information, "OKChart", OKChartCustomMsgBox.NoticeLevel.INFORMATION)
                     txt검색.Select()
-                    tmpWebService.Dispose()
                     Exit Sub
                 End If
 
@@ -144,13 +143,13 @@ Public Class RoadNameAddress2UserControl
                     txt검색.Select()
                 End If
 
-                tmpWebService.Dispose()
             Else
                 txt검색.Select()
             End If
         Catch ex As Exception
             OKChartCustomMsgBox.OKChartMsgBox("검색결과가 없습니다.", MsgBoxStyle.Information, "OKChart", OKChartCustomMsgBox.NoticeLevel.INFORMATION)
         Finally
+            If tmpWebService IsNot Nothing Then tmpWebService.Dispose()
             Me.Cursor = Cursors.Default
         End Try
     End Sub
@@ -163,6 +162,8 @@ Public Class RoadNameAddress2UserControl
         ' Only the OK button stores the region; double-click and Enter on the grid pass the row
         ' without saving it.
         SettingSave()
+
+        If tdgZipCode.RowCount = 0 Then Exit Sub
 
         ' These column names must match the columns of the service's DataSet.
         RaiseEvent btnDSelect(sender, New ZipCodeEventArgs With {
