@@ -45,9 +45,10 @@ Public Class RoadNameAddressCommand
     ''' Returns False when the dialog is cancelled or an exception is shown, True otherwise.
     ''' </summary>
     Public Function SearchAddress(ByVal Prm_Search As String) As Boolean
+        Dim oWs As WebServiceClientLibrary.ZipCodeServiceBridge = Nothing
         Try
 
-            Dim oWs As New WebServiceClientLibrary.ZipCodeServiceBridge
+            oWs = New WebServiceClientLibrary.ZipCodeServiceBridge
             Dim m_juso_ds As DataSet
             Dim sHangJungDong As String = ""
 
@@ -77,7 +78,6 @@ Public Class RoadNameAddressCommand
                 ' Only the text before the first hyphen is searched, e.g. "123-45" searches "123".
                 mItem = Prm_Search.Split("-")
                 m_juso_ds = oWs.GetZipCodeDS(m_SearchType, mItem(0), sHangJungDong)
-                oWs.Dispose()
             End If
 
 
@@ -97,26 +97,29 @@ Public Class RoadNameAddressCommand
         Catch ex As Exception
             OBROTRA.OKChart.Tool.OKChartCustomMsgBox.OKChartMsgBox(ex.ToString(), MsgBoxStyle.Exclamation, "OKChart", OBROTRA.OKChart.Tool.OKChartCustomMsgBox.NoticeLevel.EXCEPTION)
             Return False
+        Finally
+            If oWs IsNot Nothing Then oWs.Dispose()
         End Try
 
     End Function
 
     Private Function ZipCodeFormShow(ByVal Prm_Search As String) As Boolean
-        Dim frm As New ZipCodeForm
-        Dim mBoolean As Boolean = True
-        With frm
-            .SetSearchText(Prm_Search)
+        Using frm As New ZipCodeForm
+            Dim mBoolean As Boolean = True
+            With frm
+                .SetSearchText(Prm_Search)
 
-            ' The properties are copied even on Cancel, so callers must check the return value
-            ' first.
-            If .ShowDialog() = DialogResult.Cancel Then mBoolean = False
+                ' The properties are copied even on Cancel, so callers must check the return value
+                ' first.
+                If .ShowDialog() = DialogResult.Cancel Then mBoolean = False
 
-            ZipCode = .ZipCode
-            Address = .Address
-            AddressType = .AddressType
-        End With
+                ZipCode = .ZipCode
+                Address = .Address
+                AddressType = .AddressType
+            End With
 
-        Return mBoolean
+            Return mBoolean
+        End Using
 
     End Function
 End Class
