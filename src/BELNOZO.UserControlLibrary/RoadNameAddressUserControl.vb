@@ -134,10 +134,11 @@ Public Class RoadNameAddressUserControl
     Private Sub SearchAction(ByVal Prm_Page As Integer)
 
         Dim dtsSearch As DataSet = Nothing
+        Dim clsWSBridge As ZipCodeServiceBridge = Nothing
 
         Try
             Me.Cursor = Cursors.WaitCursor
-            Dim clsWSBridge As New ZipCodeServiceBridge
+            clsWSBridge = New ZipCodeServiceBridge
             Dim strRegion As String = ""
 
             ' With no region chosen, the last saved region is used.
@@ -185,12 +186,12 @@ Public Class RoadNameAddressUserControl
             End If
 
 
-            clsWSBridge.Dispose()
 
         Catch ex As Exception
             OKChartCustomMsgBox.OKChartMsgBox("검색결과가 없습니다.(1)", MsgBoxStyle.Information, "OKChart", OKChartCustomMsgBox.NoticeLevel.Normal)
         Finally
             Me.Cursor = Cursors.Default
+            If clsWSBridge IsNot Nothing Then clsWSBridge.Dispose()
         End Try
 
     End Sub
