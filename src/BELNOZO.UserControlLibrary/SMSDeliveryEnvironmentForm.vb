@@ -38,12 +38,13 @@ Public Class SMSDeliveryEnvironmentForm
 
     Private Sub btn문자선택_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn문자선택.Click
         Try
-            Dim l_Form As New SMSFavoriteForm
-            l_Form.OkChartCF = G_OKChartCF
-            If l_Form.ShowDialog() = DialogResult.OK Then
-                ' The wording is replaced only on OK. A picker error leaves it unchanged.
-                txtMsg.Text = l_Form.SelectMessage()
-            End If
+            Using l_Form As New SMSFavoriteForm
+                l_Form.OkChartCF = G_OKChartCF
+                If l_Form.ShowDialog() = DialogResult.OK Then
+                    ' The wording is replaced only on OK. A picker error leaves it unchanged.
+                    txtMsg.Text = l_Form.SelectMessage()
+                End If
+            End Using
         Catch ex As Exception
 
         End Try
