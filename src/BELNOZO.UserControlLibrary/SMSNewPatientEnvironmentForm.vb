@@ -78,19 +78,22 @@ Public Class SMSNewPatientEnvironmentForm
     Private Sub btn문자선택_Click(sender As Object, e As EventArgs) Handles btn문자선택.Click
         Try
 
-            Dim newSMSFavoriteForm As New SMSFavoriteForm()
+            Using newSMSFavoriteForm As New SMSFavoriteForm()
 
 
-            newSMSFavoriteForm.OkChartCF = G_OKChartCF
+                newSMSFavoriteForm.OkChartCF = G_OKChartCF
 
-            If DialogResult.OK = newSMSFavoriteForm.ShowDialog() Then
+                If DialogResult.OK = newSMSFavoriteForm.ShowDialog() Then
 
-                ' The message is replaced only when the picker returns OK.
-                txtMsg.Text = newSMSFavoriteForm.SelectMessage()
+                    ' The message is replaced only when the picker returns OK.
+                    txtMsg.Text = newSMSFavoriteForm.SelectMessage()
 
-            End If
+                End If
+            End Using
 
         Catch ex As Exception
+
+            OKChartCustomMsgBox.OKChartMsgBox(ex.ToString(), vbInformation + vbOKOnly, "OKChart")
 
         End Try
     End Sub
@@ -102,9 +105,14 @@ Public Class SMSNewPatientEnvironmentForm
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
 
 
-        m_CTISetting.SaveSetting("BELNOZO-신규환자문자사용여부", chk사용여부.Checked)
-        m_CTISetting.SaveSetting("BELNOZO-신규환자문자", txtMsg.Text)
-        m_CTISetting.SaveSetting("BELNOZO-신규환자문자설정", cbo시작설정.SelectedIndex)
+        Try
+            m_CTISetting.SaveSetting("BELNOZO-신규환자문자사용여부", chk사용여부.Checked)
+            m_CTISetting.SaveSetting("BELNOZO-신규환자문자", txtMsg.Text)
+            m_CTISetting.SaveSetting("BELNOZO-신규환자문자설정", cbo시작설정.SelectedIndex)
+        Catch ex As Exception
+            OKChartCustomMsgBox.OKChartMsgBox(ex.ToString(), vbInformation + vbOKOnly, "OKChart")
+            Return
+        End Try
 
         OKChartCustomMsgBox.OKChartMsgBox("저장이 완료되었습니다.", vbInformation + vbOKOnly, "OKChart")
         Me.Close()
