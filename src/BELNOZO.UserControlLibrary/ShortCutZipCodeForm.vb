@@ -97,14 +97,18 @@ Public Class ShortCutZipCodeForm
             Else
                 ' If several rows share the alias, the values of the last one are kept.
                 For Each drow As DataRow In drows
-                    ZipCode = drow("ZIPCODE")
-                    Address = drow("address")
-                    ShortCutName = drow("CallSign")
+                    ZipCode = drow("ZIPCODE").ToString
+                    Address = drow("address").ToString
+                    ShortCutName = drow("CallSign").ToString
                 Next
 
                 Return blnExist
             End If
         Catch ex As Exception
+            ZipCode = ""
+            Address = ""
+            ShortCutName = ""
+            OKChartMsgBox(ex.Message, MsgBoxStyle.Exclamation, "OKChart", NoticeLevel.Normal)
             Return False
         End Try
     End Function
