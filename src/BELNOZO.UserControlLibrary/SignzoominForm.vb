@@ -83,6 +83,10 @@ Friend Class SignzoominForm
             PictureBox.Image = Drawbitmap       ' 픽쳐박스에 이미지세팅
 
         Catch ex As Exception
+            If Drawgraphics Is Nothing Then
+                Drawbitmap = New Bitmap(PictureBox.Width, PictureBox.Height)
+                Drawgraphics = Graphics.FromImage(Drawbitmap)
+            End If
             ImageClear()        ' ERROR시이미지클리어
         End Try
         '
@@ -151,6 +155,14 @@ Friend Class SignzoominForm
 
     Private Sub btn삭제_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn삭제.Click
         ImageClear()
+    End Sub
+
+    Private Sub SignzoominForm_Disposed(sender As Object, e As System.EventArgs) Handles MyBase.Disposed
+        If Drawgraphics IsNot Nothing Then
+            Drawgraphics.Dispose()
+            Drawgraphics = Nothing
+        End If
+        myPen.Dispose()
     End Sub
 
 
