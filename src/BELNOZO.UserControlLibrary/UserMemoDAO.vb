@@ -42,6 +42,8 @@ Public Class UserMemoDAO
                                                         intRowAffected, _
                                                         Nothing _
                                                         )
+        Else
+            Return False
         End If
         DBUpdateHelper = Nothing
         Return True
