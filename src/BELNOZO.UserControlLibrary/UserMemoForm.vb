@@ -76,6 +76,8 @@ Public Class UserMemoForm
     End Sub
 
     Private Sub UserMemoForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        If m_dsResult Is Nothing Then Return
+
         ' Commits pending grid cell edits into the table before the save reads it.
         ugrdMemo.UpdateData()
 
@@ -116,8 +118,9 @@ Public Class UserMemoForm
             DefineDataBinding()
         Catch ex As Exception
             ' Any failure above leaves m_DAO or m_dsResult unset. Every later handler assumes both
-            ' exist.
+            ' exist, so the form is closed.
             OKChartMsgBox("DB연결 메소드를 확인하세요.", MsgBoxStyle.Information, "OKChart", NoticeLevel.Normal)
+            Me.Close()
         End Try
 
 
@@ -217,14 +220,14 @@ Public Class UserMemoForm
         Try
             ' Ends any unfinished edit of the current row before another row becomes current.
             ' Errors are ignored.
-            Me.BindingContext(m_dsResult.Tables(0)).CancelCurrentEdit()
+            Me.BindingContext(m_dsResult.Tables(0)).EndCurrentEdit()
         Catch ex As Exception
 
         End Try
     End Sub
 
     Private Sub btn글자_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn글자.Click
-        FontDialog.ShowDialog()
+        If FontDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         rtfMemo.SelectionFont = FontDialog.Font
         rtfMemo.Focus()
@@ -235,7 +238,7 @@ Public Class UserMemoForm
     End Sub
 
     Private Sub btn색깔_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn색깔.Click
-        ColorDialog.ShowDialog()
+        If ColorDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         rtfMemo.SelectionColor = ColorDialog.Color
         rtfMemo.Focus()
@@ -265,7 +268,8 @@ Public Class UserMemoForm
 
     Private Sub i붙혀넣기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles i붙혀넣기.Click
         ' Pasted text always goes to the end of the memo, not at the caret.
-        rtfMemo.Text &= My.Computer.Clipboard.GetText()
+        rtfMemo.Select(rtfMemo.TextLength, 0)
+        rtfMemo.SelectedText = My.Computer.Clipboard.GetText()
         rtfMemo.Select(rtfMemo.TextLength, 0)
 
     End Sub
