@@ -46,6 +46,8 @@ Public Class ZipCodeUserControl
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
 
+        If tdgZipCode.DataSource Is Nothing Then Exit Sub
+
         Dim hsResult As New Hashtable
         ' Reads the grid's current row; handlers of btnDSelect depend on these two key names.
         hsResult.Add("ZIPCode", tdgZipCode(tdgZipCode.Row, "ZIPCode").ToString)
@@ -106,6 +108,8 @@ Public Class ZipCodeUserControl
     ''' Uses the grid's current row, not the row under the pointer.
     ''' </summary>
     Private Sub tdgZipCode_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles tdgZipCode.MouseDoubleClick
+
+        If tdgZipCode.DataSource Is Nothing Then Exit Sub
 
         Dim hsResult As New Hashtable
         hsResult.Add("ZIPCode", tdgZipCode(tdgZipCode.Row, "ZIPCode").ToString)
