@@ -196,9 +196,9 @@ Public Class CustomerImageSignUserControl
         frm.Location = Me.PointToScreen(PictureBox.Location)
 
         If frm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            ' The enlarged result is scaled back to the control's size and becomes the bitmap that
-            ' later strokes draw on.
-            Drawbitmap = New Bitmap(frm.Signimage, Width, Height)
+            ' The enlarged result is scaled back to the PictureBox's size and becomes the bitmap
+            ' that later strokes draw on.
+            Drawbitmap = New Bitmap(frm.Signimage, PictureBox.Width, PictureBox.Height)
             Drawbitmap.MakeTransparent(Color.Transparent)
             Drawgraphics = Graphics.FromImage(Drawbitmap)
             PictureBox.Image = Drawbitmap
