@@ -173,6 +173,7 @@ Public Class RoadNameAddress2UserControl
     End Sub
 
     Private Sub tdgZipCode_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles tdgZipCode.MouseDoubleClick
+        If tdgZipCode.RowCount = 0 Then Exit Sub
         RaiseEvent btnDSelect(sender, New ZipCodeEventArgs With {
             .ZipCode = tdgZipCode(tdgZipCode.Row, "우편번호").ToString(),
             .RoadNameAddress = tdgZipCode(tdgZipCode.Row, "도로명주소").ToString(),
@@ -180,7 +181,7 @@ Public Class RoadNameAddress2UserControl
     End Sub
 
     Private Sub tdgZipCode_KeyDown(sender As Object, e As KeyEventArgs) Handles tdgZipCode.KeyDown
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter AndAlso tdgZipCode.RowCount > 0 Then
             RaiseEvent btnDSelect(sender, New ZipCodeEventArgs With {
                 .ZipCode = tdgZipCode(tdgZipCode.Row, "우편번호").ToString(),
                 .RoadNameAddress = tdgZipCode(tdgZipCode.Row, "도로명주소").ToString(),

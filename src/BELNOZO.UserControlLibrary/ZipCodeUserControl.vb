@@ -95,7 +95,7 @@ Public Class ZipCodeUserControl
 
     Private Sub tdgZipCode_KeyDown(sender As Object, e As KeyEventArgs) Handles tdgZipCode.KeyDown
 
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter AndAlso tdgZipCode.DataSource IsNot Nothing Then
             Dim hsResult As New Hashtable
             hsResult.Add("ZIPCode", tdgZipCode(tdgZipCode.Row, "ZIPCode").ToString)
             hsResult.Add("Address", tdgZipCode(tdgZipCode.Row, "Address").ToString)
