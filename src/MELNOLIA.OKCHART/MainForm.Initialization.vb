@@ -115,6 +115,16 @@ Partial Public Class MainForm
             Return _serverInstanceName
         End Get
     End Property
+
+    ''' <summary>
+    ''' SQL Server names the Windows service of a named instance "MSSQL$" plus the instance name,
+    ''' and that of the default instance "MSSQLSERVER".
+    ''' </summary>
+    Private ReadOnly Property ServerServiceName() As String
+        Get
+            Return If(XMLSupport.ServerNameXML.Contains("\"), "MSSQL$" & ServerInstanceName, "MSSQLSERVER")
+        End Get
+    End Property
 #End Region
 
 #Region "Functions"
@@ -126,10 +136,8 @@ Partial Public Class MainForm
             Dim pleaseWait As PleaseWaitUsingThread = New PleaseWaitUsingThread
             pleaseWait.ShowWaitDialogUsingThread("SQL엔진을 실행하고 있습니다. 잠시 기다려 주십시오.", 9, False, Integer.MaxValue)
 
-            ' SQL Server names the Windows service of a named instance "MSSQL$" plus the instance
-            ' name, and that of the default instance "MSSQLSERVER".
             Try
-                ServiceStart(If(XMLSupport.ServerNameXML.Contains("\"), "MSSQL$" & ServerInstanceName, "MSSQLSERVER"))
+                ServiceStart(ServerServiceName)
             Finally
                 pleaseWait.TerminateUsingThread()
             End Try

@@ -128,8 +128,8 @@ Partial Public Class MainForm
         Dim pwt = New PleaseWaitUsingThread()
         pwt.ShowWaitDialogUsingThread("SQL엔진을 실행하고 있습니다. 잠시 기다려 주십시오.", 9, False, Integer.MaxValue)
         ' Named instances run as the service MSSQL$<instance>; for example, instance INST gives
-        ' MSSQL$INST. The default instance runs as MSSQLSERVER.
-        ServiceStart(If(XMLSupport.ServerNameXML.Contains("\"), "MSSQL$" & ServerInstanceName, "MSSQLSERVER"))
+        ' MSSQL$INST.
+        ServiceStart(ServerServiceName)
         pwt.TerminateUsingThread()
     End Sub
 
@@ -137,7 +137,7 @@ Partial Public Class MainForm
         Dim pwt = New PleaseWaitUsingThread()
         pwt.ShowWaitDialogUsingThread("SQL엔진을 종료하고 있습니다. 잠시 기다려 주십시오.", 9, False, Integer.MaxValue)
         Try
-            ServiceStop(If(XMLSupport.ServerNameXML.Contains("\"), "MSSQL$" & ServerInstanceName, "MSSQLSERVER"))
+            ServiceStop(ServerServiceName)
         Finally
             pwt.TerminateUsingThread()
         End Try
