@@ -73,9 +73,9 @@ Public Class SvrConnectedComputerListsForm
 
                 Dim lists = eQuery.ToList
 
-                ' With no matching host the list is not cleared and keeps its previous contents.
+                ' Cleared first, so with no matching host the list is left empty.
+                uxComListLB.Items.Clear()
                 If lists.Count > 0 Then
-                    uxComListLB.Items.Clear()
                     uxComListLB.Items.Add("")
                     uxComListLB.Items.Add("No          컴퓨터이름")
                     uxComListLB.Items.Add("----------------------------------")

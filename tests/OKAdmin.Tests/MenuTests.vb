@@ -64,14 +64,20 @@ Public Class MenuTests
             chart.Open()
             Dim limit As String = Nothing
             Dim computers As New List(Of String)
+            Dim refreshed As New List(Of String)
             host.Act = Sub(box)
                            If TypeOf box IsNot SvrConnectedComputerListsForm Then Return
                            limit = OKAdminTestHost.Field(Of Control)(box, "uxAllowingConnComputerCountUTE").Text
                            computers.AddRange(OKAdminTestHost.Field(Of ListBox)(box, "uxComListLB").Items.Cast(Of String)())
+                           ' Refresh after the last computer has gone lists none.
+                           chart.Close()
+                           OKAdminTestHost.Field(Of Button)(box, "uxRefreshUB").PerformClick()
+                           refreshed.AddRange(OKAdminTestHost.Field(Of ListBox)(box, "uxComListLB").Items.Cast(Of String)())
                        End Sub
             ClickTool(host, form, "uxConnectedComputerListButton")
             Assert.Equal("7", limit)
             Assert.Contains("1.           DESK-07", computers)
+            Assert.DoesNotContain("1.           DESK-07", refreshed)
         End Using
     End Sub
 
