@@ -319,7 +319,7 @@ Public Class GrpMsgEnvironmentForm
 
     Private Sub btn삭제_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn삭제.Click
         ugrd문자.DeleteSelectedRows(False)
-        For Each dr As Infragistics.Win.UltraWinGrid.UltraGridRow In ugrd문자.Rows
+        For Each dr As Infragistics.Win.UltraWinGrid.UltraGridRow In ugrd문자.Rows.Cast(Of UltraGridRow)().ToArray()
             If dr.Cells("PK").Value = -1 Then dr.Delete()
         Next
         m_DAO.SaveGrpMsgCMst(m_dsGrpMsgCMst, Me.BindingContext)
@@ -360,8 +360,8 @@ Public Class GrpMsgEnvironmentForm
         txtMsg.Text = ""
         txt파일이름.Text = ""
         btn문자타입.Text = "LMS"
-        ' Clears the stored image along with the text and the type.
-        Me.ugrd문자.ActiveRow.Cells("MMSFile").Value = Nothing
+        ' Clears the stored image along with the text and the type, when the group has a message row.
+        If Me.ugrd문자.ActiveRow IsNot Nothing Then Me.ugrd문자.ActiveRow.Cells("MMSFile").Value = Nothing
     End Sub
 
     Private Sub btn문자타입_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn문자타입.Click

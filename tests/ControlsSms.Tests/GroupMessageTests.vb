@@ -97,8 +97,12 @@ Public Class GroupMessageTests
         _dialogs.Run(Sub() Control(Of Button)(form, "btn문자선택").PerformClick(), Sub(picker) PickPhrase(picker, 1))
         Control(Of Button)(form, "btn저장").Select()
         _dialogs.Run(Sub() Control(Of Button)(form, "btn저장").PerformClick())
-        form.Close()
         Assert.Contains("문자을 저장했습니다.", _dialogs.Texts.Last())
+        ' 취소 in a bundle with no messages clears the boxes and fails nothing.
+        groups.Rows(2).Activated = True
+        Control(Of Button)(form, "btn문자취소").PerformClick()
+        Assert.Equal("LMS", Control(Of Button)(form, "btn문자타입").Text)
+        form.Close()
 
         Assert.Equal("MMS|map.png", _standIns.Scalar("SELECT SMSType + '|' + MMSFileName FROM GrpMsgCMst WHERE GrpPK = 4 AND Message = N'약도를 보내 드립니다.'"))
         Assert.Equal(_standIns.Image, _standIns.Scalar("SELECT MMSFile FROM GrpMsgCMst WHERE GrpPK = 4"))
