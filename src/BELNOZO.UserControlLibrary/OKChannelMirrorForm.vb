@@ -12,7 +12,7 @@ Partial Friend Class OKChannelMirrorForm
     ''' </summary>
     Private Shared Mirror As OKChannelMirrorForm
     ''' <summary>
-    ''' A single args object is reused for every click on the "접수" button.
+    ''' A single args object is reused for every click on the "접수" button; Cancel is reset each time.
     ''' </summary>
     Private Shared m_ChannelEventArgs As OKChannelEventArgs
     ''' <summary>
@@ -121,7 +121,7 @@ Partial Friend Class OKChannelMirrorForm
         Try
             Dim sType As String = ""
             Dim sMsg As String = ""
-            Dim bReCall As Boolean = False
+            Dim bReCall As Boolean = True
             Dim ds As DataSet = Nothing
             Dim strReserved As String = ""
             Dim PhotoImage As Image = Nothing
@@ -180,11 +180,8 @@ Partial Friend Class OKChannelMirrorForm
                         ' One alert is shown per exactly matching row, so patients who share a
                         ' number each get a window.
                         Me.DesktopAlertShowWindowInfo(sMsg, Me.p_CustomerPK & "|" & Me.p_Name & "|" & Prm_Number, PhotoImage)
-                        ' Only the last row's result decides whether the unregistered-patient
-                        ' alert follows the loop.
+                        ' Any exact match means no unregistered-patient alert follows the loop.
                         bReCall = False
-                    Else
-                        bReCall = True
                     End If
                     ' Cleared so one row's photo is not shown for the next row.
                     PhotoImage = Nothing
@@ -294,6 +291,7 @@ Partial Friend Class OKChannelMirrorForm
                         With m_ChannelEventArgs
                             .CustomerPK = CInt(aData(0))
                             .Name = aData(1)
+                            .Cancel = False
                         End With
                     End If
                     RaiseEvent btnD등록(sender, m_ChannelEventArgs)

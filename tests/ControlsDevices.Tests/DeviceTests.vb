@@ -109,10 +109,16 @@ Public Class DeviceTests
     Public Sub BeaconMessageFindsThePatientByPhone()
         Scalar("MasterDB", "DELETE FROM t_HospSetup WHERE HS_Key = 'BELNOZO-BEACONMAJOR'; INSERT INTO t_HospSetup (HS_Key, HS_Value) VALUES ('BELNOZO-BEACONMAJOR', '777')")
         Dim pk = CInt(Scalar("MasterDB", "INSERT INTO CUSTOMER (sn, name, tel, cell) VALUES ('9001', @p0, '02-111-2222', '010-4321-8765'); SELECT MAX(Customer_PK) FROM CUSTOMER", "박비콘"))
+        ' Found by the same LIKE pattern but not equal: the exact match before it still decides.
+        Scalar("MasterDB", "INSERT INTO CUSTOMER (sn, name, tel, cell) VALUES ('9002', @p0, '02-111-3333', '011-4321-8765')", "최비슷")
         Scalar("MasterDB", "INSERT INTO Reservation_New (Res_Customer_PK, Res_Date) VALUES (@p0, @p1)", pk, Format(Now, "yyyy-MM-dd"))
         Dim beacon As New OKChannelCommand With {.FullConnectionFactory = _factory}
         Dim registered As OKChannelEventArgs = Nothing
-        AddHandler beacon.btnD등록, Sub(sender, e) registered = e
+        Dim keepOpen = True
+        AddHandler beacon.btnD등록, Sub(sender, e)
+                                       registered = e
+                                       If keepOpen Then e.Cancel = True
+                                   End Sub
 
         Assert.True(beacon.DesktopAlertStart())
         beacon.ReceiveMessages("BRA{777/}{박/}{010-4321-8765/}")
@@ -121,9 +127,15 @@ Public Class DeviceTests
         Assert.Contains("(예약)", String.Join(" ", ModalAnswerer.AllControls(alert).OfType(Of Label)().Select(Function(l) l.Text)))
 
         ' The buttons stand right to left: 닫기, 내역, 접수.
-        DirectCast(ModalAnswerer.AllControls(alert).OfType(Of FlowLayoutPanel)().Single().Controls(2), Button).PerformClick()
+        Dim accept = DirectCast(ModalAnswerer.AllControls(alert).OfType(Of FlowLayoutPanel)().Single().Controls(2), Button)
+        accept.PerformClick()
         Assert.Equal(pk, registered.CustomerPK)
         Assert.Equal("박비콘", registered.Name)
+        ' A cancelled 접수 keeps the alert; the next one, not cancelled, closes it.
+        Assert.True(alert.Visible)
+        keepOpen = False
+        accept.PerformClick()
+        Assert.False(alert.Visible)
     End Sub
 
     <Fact>
