@@ -318,6 +318,7 @@ Public Class GrpMsgEnvironmentForm
     End Sub
 
     Private Sub btn삭제_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn삭제.Click
+        If m_GrpPK = 0 Then Exit Sub
         ugrd문자.DeleteSelectedRows(False)
         For Each dr As Infragistics.Win.UltraWinGrid.UltraGridRow In ugrd문자.Rows.Cast(Of UltraGridRow)().ToArray()
             If dr.Cells("PK").Value = -1 Then dr.Delete()

@@ -92,6 +92,8 @@ Public Class GroupMessageTests
     Public Sub PickedPhraseWithImageIsSavedAsMms()
         Dim form = Shown(New GrpMsgEnvironmentForm With {.FullConnectionFactory = _cf})
         Dim groups = Control(Of Infragistics.Win.UltraWinGrid.UltraGrid)(form, "ugrd묶음문자")
+        ' 삭제 before any bundle is chosen deletes nothing and fails nothing.
+        Control(Of Button)(form, "btn삭제").PerformClick()
         groups.Rows(3).Activated = True
         Control(Of Button)(form, "btn추가").PerformClick()
         _dialogs.Run(Sub() Control(Of Button)(form, "btn문자선택").PerformClick(), Sub(picker) PickPhrase(picker, 1))
